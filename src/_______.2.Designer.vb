@@ -1,0 +1,4 @@
+Partial Class 主畫面_股票通
+    Inherits System.Windows.Forms.Form
+
+End Class

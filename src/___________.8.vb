@@ -1,0 +1,89 @@
+Public Class 系統設定_自訂連結設定
+    Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
+        Dim iReturn As MsgBoxStyle
+        iReturn = MsgBoxStyle.YesNo
+        iReturn = MsgBox("您是否確定要離開自定連結設定功能?", MsgBoxStyle.YesNo)
+        ' AbortRetryIgnore (2) Or YesNo (4) is 6, the value MsgBox returns for Yes, so only Yes
+        ' closes the form and No leaves it open.
+        If iReturn = (MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.YesNo) Then
+            Me.Dispose()
+        Else
+        End If
+    End Sub
+
+    Private Sub 系統設定_自訂連結設定_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+        ' Enter is character 13; KeyPreview is set on the form, so this runs before the focused
+        ' text box and Enter moves focus like Tab.
+        If Asc(e.KeyChar) = 13 Then
+            My.Computer.Keyboard.SendKeys("{TAB}") '先按下enter接著會執行Tab
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Keys never saved fall back to these defaults; only link 1 has a preset title and URL.
+    ''' </summary>
+    Private Sub 系統設定_自訂連結設定_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        自訂連結1標題.Text = GetSystemSet("自訂連結1標題", "當日行情")
+        自訂連結1連結.Text = GetSystemSet("自訂連結1連結", "http://tw.stock.yahoo.com/q/q?s=股票代號")
+        自訂連結2標題.Text = GetSystemSet("自訂連結2標題", "未設定")
+        自訂連結2連結.Text = GetSystemSet("自訂連結2連結", "")
+        自訂連結3標題.Text = GetSystemSet("自訂連結3標題", "未設定")
+        自訂連結3連結.Text = GetSystemSet("自訂連結3連結", "")
+        自訂連結4標題.Text = GetSystemSet("自訂連結4標題", "未設定")
+        自訂連結4連結.Text = GetSystemSet("自訂連結4連結", "")
+        自訂連結5標題.Text = GetSystemSet("自訂連結5標題", "未設定")
+        自訂連結5連結.Text = GetSystemSet("自訂連結5連結", "")
+        自訂連結6標題.Text = GetSystemSet("自訂連結6標題", "未設定")
+        自訂連結6連結.Text = GetSystemSet("自訂連結6連結", "")
+        自訂連結7標題.Text = GetSystemSet("自訂連結7標題", "未設定")
+        自訂連結7連結.Text = GetSystemSet("自訂連結7連結", "")
+        自訂連結8標題.Text = GetSystemSet("自訂連結8標題", "未設定")
+        自訂連結8連結.Text = GetSystemSet("自訂連結8連結", "")
+        自訂連結9標題.Text = GetSystemSet("自訂連結9標題", "未設定")
+        自訂連結9連結.Text = GetSystemSet("自訂連結9連結", "")
+        自訂連結10標題.Text = GetSystemSet("自訂連結10標題", "未設定")
+        自訂連結10連結.Text = GetSystemSet("自訂連結10連結", "")
+    End Sub
+
+    ''' <summary>
+    ''' Titles and URLs are trimmed before saving. Tab pages 1 to 10 take the titles of links 1 to
+    ''' 10, padded with two spaces each side, and page 0 is left as is, so the main tab control
+    ''' needs at least 11 pages.
+    ''' </summary>
+    Private Sub 存入離開_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 存入離開.Click
+        WriteSystemSet("自訂連結1標題", Trim(自訂連結1標題.Text))
+        WriteSystemSet("自訂連結1連結", Trim(自訂連結1連結.Text))
+        WriteSystemSet("自訂連結2標題", Trim(自訂連結2標題.Text))
+        WriteSystemSet("自訂連結2連結", Trim(自訂連結2連結.Text))
+        WriteSystemSet("自訂連結3標題", Trim(自訂連結3標題.Text))
+        WriteSystemSet("自訂連結3連結", Trim(自訂連結3連結.Text))
+        WriteSystemSet("自訂連結4標題", Trim(自訂連結4標題.Text))
+        WriteSystemSet("自訂連結4連結", Trim(自訂連結4連結.Text))
+        WriteSystemSet("自訂連結5標題", Trim(自訂連結5標題.Text))
+        WriteSystemSet("自訂連結5連結", Trim(自訂連結5連結.Text))
+        WriteSystemSet("自訂連結6標題", Trim(自訂連結6標題.Text))
+        WriteSystemSet("自訂連結6連結", Trim(自訂連結6連結.Text))
+        WriteSystemSet("自訂連結7標題", Trim(自訂連結7標題.Text))
+        WriteSystemSet("自訂連結7連結", Trim(自訂連結7連結.Text))
+        WriteSystemSet("自訂連結8標題", Trim(自訂連結8標題.Text))
+        WriteSystemSet("自訂連結8連結", Trim(自訂連結8連結.Text))
+        WriteSystemSet("自訂連結9標題", Trim(自訂連結9標題.Text))
+        WriteSystemSet("自訂連結9連結", Trim(自訂連結9連結.Text))
+        WriteSystemSet("自訂連結10標題", Trim(自訂連結10標題.Text))
+        WriteSystemSet("自訂連結10連結", Trim(自訂連結10連結.Text))
+
+        '再重新叫出主視窗中的各選項頁名子
+        主畫面_股票通.功能頁簽.TabPages.Item(1).Text = "  " & Trim(自訂連結1標題.Text) & "  "
+        主畫面_股票通.功能頁簽.TabPages.Item(2).Text = "  " & Trim(自訂連結2標題.Text) & "  "
+        主畫面_股票通.功能頁簽.TabPages.Item(3).Text = "  " & Trim(自訂連結3標題.Text) & "  "
+        主畫面_股票通.功能頁簽.TabPages.Item(4).Text = "  " & Trim(自訂連結4標題.Text) & "  "
+        主畫面_股票通.功能頁簽.TabPages.Item(5).Text = "  " & Trim(自訂連結5標題.Text) & "  "
+        主畫面_股票通.功能頁簽.TabPages.Item(6).Text = "  " & Trim(自訂連結6標題.Text) & "  "
+        主畫面_股票通.功能頁簽.TabPages.Item(7).Text = "  " & Trim(自訂連結7標題.Text) & "  "
+        主畫面_股票通.功能頁簽.TabPages.Item(8).Text = "  " & Trim(自訂連結8標題.Text) & "  "
+        主畫面_股票通.功能頁簽.TabPages.Item(9).Text = "  " & Trim(自訂連結9標題.Text) & "  "
+        主畫面_股票通.功能頁簽.TabPages.Item(10).Text = "  " & Trim(自訂連結10標題.Text) & "  "
+        ' Saving closes the dialog at once, with no confirmation prompt.
+        Me.Dispose()
+    End Sub
+End Class
