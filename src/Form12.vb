@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 Public Class 記錄管理_股票代碼新增視窗
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 股票代號_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles 股票代號.Enter

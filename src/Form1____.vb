@@ -110,7 +110,7 @@ Partial Public Class 主畫面_股票通
     End Sub
 
     Private Sub 關閉退出_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 新增股票_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 新增股票.Click

@@ -61,7 +61,7 @@ Public Class 系統設定_系統設定作業
     ''' Closes the dialog without saving anything.
     ''' </summary>
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     ''' <summary>
@@ -167,7 +167,7 @@ Public Class 系統設定_系統設定作業
         主畫面_股票通.ResizeWindow()
         ' The main window is reloaded and resized first, so the new fonts and widths are already
         ' in place.
-        Dispose()
+        Close() : Dispose()
     End Sub
 
 

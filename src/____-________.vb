@@ -1,7 +1,7 @@
 Public Class 記錄管理_歷始股價資料匯入
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 資料匯入_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 資料匯入.Click
@@ -97,7 +97,7 @@ Public Class 記錄管理_歷始股價資料匯入
         FileClose(1)
         主畫面_股票通.LoadStockPriceData(主畫面_股票通.股票代號記錄.Text)
         MsgBox("資料匯入完成!", MsgBoxStyle.Information)
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 檔案倒三角_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 檔案倒三角.Click

@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 Public Class 系統設定_註冊軟體
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 註冊軟體_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 註冊軟體.Click
@@ -20,7 +20,7 @@ Public Class 系統設定_註冊軟體
             主畫面_股票通.Text = "股票通-股價資料管理系統 2.8"
             已註冊 = True
             MsgBox("您的註冊序號已正確的登入，感謝您的註冊！", MsgBoxStyle.OkOnly)
-            Me.Dispose()
+            Me.Close() : Me.Dispose()
         Else
             MsgBox("不是正確的軟體序號請重新輸入！", MsgBoxStyle.Information)
             註冊序號.Focus()

@@ -511,7 +511,7 @@ Public Class 股票管理_股票買賣管理
         WriteSystemSet("股票管理股票現值寬度", 資料顯示.Columns("股票現值").Width)
         WriteSystemSet("股票管理投資損益寬度", 資料顯示.Columns("投資損益").Width)
         WriteSystemSet("股票管理報酬率寬度", 資料顯示.Columns("報酬率").Width)
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 新增交易_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 新增交易.Click

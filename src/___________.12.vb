@@ -1,7 +1,7 @@
 Public Class 記錄管理_更新股價視窗
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 開始更新_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 開始更新.Click
@@ -48,7 +48,7 @@ Public Class 記錄管理_更新股價視窗
         Loop
         主畫面_股票通.LoadStockPriceData(股票代號記錄.Text)
         MsgBox("股價資料更新完成!", MsgBoxStyle.Information)
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 記錄管理_更新股價視窗_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress

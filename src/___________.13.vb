@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Public Class 資料庫_資料庫壓縮作業
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 資料庫_資料庫壓縮作業_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -74,7 +74,7 @@ Public Class 資料庫_資料庫壓縮作業
         MsgBox("資料庫壓縮作業已完成!", MsgBoxStyle.Information)
         開始壓縮.Enabled = True
         關閉退出.Enabled = True
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
         Exit Sub
 ErrorHandler:
         MsgBox(Err.Description)

@@ -127,7 +127,7 @@ Partial Public Class 投資組合_條件選股視窗
     End Sub
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 資料查詢_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 資料查詢.Click

@@ -2,7 +2,7 @@ Public Class 投資組合_股票修改視窗
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
         ' Closes without saving.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 投資組合_股票修改視窗_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -196,7 +196,7 @@ Public Class 投資組合_股票修改視窗
         If Trim(股票代號記錄.Text) <> Trim(股票代號.Text) Then
             主畫面_股票通.LoadStockPriceData(Trim(股票代號.Text))
         End If
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 投資組合_股票修改視窗_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus

@@ -3,7 +3,7 @@ Public Class 投資組合_股票新增視窗
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
         ' Closing discards the entry without saving.
-        Dispose()
+        Close() : Dispose()
     End Sub
 
 
@@ -292,7 +292,7 @@ Public Class 投資組合_股票新增視窗
         MYC.ExecuteNonQuery()
         主畫面_股票通.LoadStockList(CInt(CVal(投資組合代號.Text)), DS_SUM)
         主畫面_股票通.LoadStockPriceData(Trim(股票代號.Text))
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     ''' <summary>

@@ -6,7 +6,7 @@ Public Class 系統設定_自訂連結設定
         ' AbortRetryIgnore (2) Or YesNo (4) is 6, the value MsgBox returns for Yes, so only Yes
         ' closes the form and No leaves it open.
         If iReturn = (MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.YesNo) Then
-            Me.Dispose()
+            Me.Close() : Me.Dispose()
         Else
         End If
     End Sub
@@ -84,6 +84,6 @@ Public Class 系統設定_自訂連結設定
         主畫面_股票通.功能頁簽.TabPages.Item(9).Text = "  " & Trim(自訂連結9標題.Text) & "  "
         主畫面_股票通.功能頁簽.TabPages.Item(10).Text = "  " & Trim(自訂連結10標題.Text) & "  "
         ' Saving closes the dialog at once, with no confirmation prompt.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 End Class

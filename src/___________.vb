@@ -5,7 +5,7 @@ Public Class 投資組合_批次加入股票
     '*************************************************************************
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
         ' Dispose closes the form without saving anything.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     '*************************************************************************
@@ -101,7 +101,7 @@ Public Class 投資組合_批次加入股票
             主畫面_股票通.投資組合框.SelectedIndex = 投資組合.SelectedIndex
             主畫面_股票通.LoadStockList(投資組合.SelectedIndex + 1, 0)
             MsgBox("股票資料加入完成!", vbInformation)
-            Me.Dispose()
+            Me.Close() : Me.Dispose()
         End If
     End Sub
 

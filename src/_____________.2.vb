@@ -104,7 +104,7 @@ Public Class 股票管理_股票結餘庫存視窗
             MsgBox("沒有任何有庫存的股票可供賣出!", MsgBoxStyle.Information)
             買進單號傳回 = ""
             庫存結餘數量傳回 = 0.0
-            Dispose()
+            Close() : Dispose()
         End If
         DataDB2.Close()
     End Sub
@@ -112,7 +112,7 @@ Public Class 股票管理_股票結餘庫存視窗
     Private Sub 取消_Click(sender As Object, e As EventArgs) Handles 取消.Click
         買進單號傳回 = ""
         庫存結餘數量傳回 = 0.0
-        Dispose()
+        Close() : Dispose()
     End Sub
 
     Private Sub 確定_Click(sender As Object, e As EventArgs) Handles 確定.Click
@@ -121,7 +121,7 @@ Public Class 股票管理_股票結餘庫存視窗
             買進單號傳回 = Trim(資料顯示.Rows.Item(資料顯示.CurrentCell.RowIndex).Cells("買進單號").Value)
             庫存結餘數量傳回 = CVal(資料顯示.Rows.Item(資料顯示.CurrentCell.RowIndex).Cells("庫存結餘數量").Value)
         End If
-        Dispose()
+        Close() : Dispose()
     End Sub
 
     Private Sub 資料顯示_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles 資料顯示.CellContentClick
@@ -135,7 +135,7 @@ Public Class 股票管理_股票結餘庫存視窗
                 買進單號傳回 = Trim(資料顯示.Rows.Item(資料顯示.CurrentCell.RowIndex).Cells("買進單號").Value)
                 庫存結餘數量傳回 = CVal(資料顯示.Rows.Item(資料顯示.CurrentCell.RowIndex).Cells("庫存結餘數量").Value)
             End If
-            Dispose()
+            Close() : Dispose()
         End If
 
     End Sub

@@ -186,7 +186,7 @@ Public Class 股票管理_股票買賣修改視窗
     End Sub
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     ''' <summary>
@@ -349,7 +349,7 @@ Public Class 股票管理_股票買賣修改視窗
 
         股票管理_股票買賣管理.LoadStockDetail(Trim(股票代號.Text), Trim(交易單號記錄.Text))
 
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Public Sub 計算庫存數量()

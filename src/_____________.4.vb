@@ -262,7 +262,7 @@ Public Class 股票管理_股票買賣新增視窗
     End Sub
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     ''' <summary>
@@ -403,7 +403,7 @@ Public Class 股票管理_股票買賣新增視窗
         股票管理_股票買賣管理.LoadStockDetail(Trim(股票代號.Text), Trim(OUTSLIPNO))
         ' Save-and-leave closes the window after the refresh. The add-next button instead clears
         ' the entry fields and keeps the date and type for the next trade.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 買進單號倒三角_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 買進單號倒三角.Click

@@ -3,7 +3,7 @@ Imports dao
 Public Class 記錄管理_刪除所有股價記錄
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Dispose()
+        Close() : Dispose()
     End Sub
 
     Private Sub 資料刪除_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 資料刪除.Click
@@ -27,7 +27,7 @@ Public Class 記錄管理_刪除所有股價記錄
             資料刪除.Enabled = True
             關閉退出.Enabled = True
             MsgBox("所有的股票代碼及歷始交易記錄已經刪除!")
-            Dispose()
+            Close() : Dispose()
         End If
     End Sub
 
@@ -85,7 +85,7 @@ Public Class 記錄管理_刪除所有股價記錄
         End If
         MyDataDB = New OleDbConnection(conn)
         MyDataDB.Open()
-        Dispose()
+        Close() : Dispose()
         Exit Sub
 ComError:
         MsgBox(Err.Description)

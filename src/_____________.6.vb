@@ -2,7 +2,7 @@ Public Class 記錄管理_更新資劵進出視窗
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
         ' Dispose closes the form. It is also called after a completed update.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 開始更新_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 開始更新.Click
@@ -57,7 +57,7 @@ Public Class 記錄管理_更新資劵進出視窗
         Loop
         主畫面_股票通.LoadStockPriceData(股票代號記錄.Text)
         MsgBox("資劵進出資料更新完成!", MsgBoxStyle.Information)
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 記錄管理_更新資劵進出視窗_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress

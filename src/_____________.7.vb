@@ -48,7 +48,7 @@ Public Class 記錄管理_歷始股價資料匯出
     '關閉退出，關閉本視窗
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
         '關閉本視窗
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     '資料匯出，將股票資料庫中的資料匯出成 CSV 檔案

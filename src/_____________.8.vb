@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Public Class 記錄管理_股票代碼修改視窗
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 股票代號_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles 股票代號.Enter
@@ -103,6 +103,6 @@ Public Class 記錄管理_股票代碼修改視窗
         CmstockRec.ExecuteNonQuery()
         ' Refresh the list window with the saved code before this form is disposed.
         My.Forms.記錄管理_股票代碼維護作業.LoadStockIdData(Trim(股票代號.Text))
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 End Class

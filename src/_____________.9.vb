@@ -10,7 +10,7 @@ Public Class 記錄管理_股票代碼維護作業
     End Sub
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Dispose()                                                                                       '釋放記錄管理_股票代碼維護作業.vb所佔資源
+        Close() : Dispose()                                                                                       '釋放記錄管理_股票代碼維護作業.vb所佔資源
     End Sub
 
     Private Sub 股票代號查詢_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles 股票代號查詢.KeyUp

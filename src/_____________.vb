@@ -6,7 +6,7 @@ Public Class 系統設定_投資組合名稱設定
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
         ' Closes without writing anything, so edits are discarded.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 系統設定_投資組合名稱設定_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -64,7 +64,7 @@ Public Class 系統設定_投資組合名稱設定
         主畫面_股票通.移動到投資組合7.Text = "移動到 [" & Trim(投資組合名稱7.Text) & "]"
         主畫面_股票通.移動到投資組合8.Text = "移動到 [" & Trim(投資組合名稱8.Text) & "]"
 
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     ''' <summary>

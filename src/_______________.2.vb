@@ -16,7 +16,7 @@ Public Class 記錄管理_股價記錄資料批次刪除
     End Sub
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub 記錄管理_股價記錄資料批次刪除_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -43,6 +43,6 @@ Public Class 記錄管理_股價記錄資料批次刪除
 
         主畫面_股票通.LoadStockPriceData(Me.股票代號記錄.Text)
         MsgBox("股價記務資料刪除完成!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 End Class

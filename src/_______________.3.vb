@@ -20,7 +20,7 @@ Public Class 記錄管理_資劵進出資料批次刪除
     End Sub
 
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Dispose()
+        Close() : Dispose()
     End Sub
 
     Private Sub 記錄管理_資劵進出資料批次刪除_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -47,7 +47,7 @@ Public Class 記錄管理_資劵進出資料批次刪除
         ' change when the user confirms.
         MsgBox("劵商進出資料刪除完成!", MsgBoxStyle.Information)
 
-        Dispose()
+        Close() : Dispose()
     End Sub
 
 

@@ -25,7 +25,7 @@ Public Class 系統設定_投資組合顯示欄位設定
     ''' Closes without writing anything, so changes to the boxes are dropped.
     ''' </summary>
     Private Sub 關閉退出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 關閉退出.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     ''' <summary>
@@ -47,7 +47,7 @@ Public Class 系統設定_投資組合顯示欄位設定
         主畫面_股票通.顯示隱藏欄位()
         MsgBox("資料設定完成!", MsgBoxStyle.Information)
         ' The dialog closes only after the user dismisses the confirmation message.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
 
     End Sub
 End Class
