@@ -7,7 +7,11 @@ Public Module 程式
     Public ReadOnly 程式組件 As Assembly = GetType(股票通.主畫面_股票通).Assembly
     Public ReadOnly 程式目錄 As String = AppDomain.CurrentDomain.BaseDirectory
     Public 主畫面 As 股票通.主畫面_股票通
-    Public Const 行情伺服器埠 As Integer = 18089
+    ''' <summary>
+    ''' A free port on this machine for the market-data stand-in, which the program reaches as its
+    ''' HTTP proxy.
+    ''' </summary>
+    Public ReadOnly 行情伺服器埠 As Integer = 空閒埠()
     Private 行情伺服器 As Process
 
     ''' <summary>
@@ -41,6 +45,13 @@ Public Module 程式
         Loop
         UI(Sub() Application.DoEvents())
     End Sub
+
+    Private Function 空閒埠() As Integer
+        Dim 監聽 As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        監聽.Start()
+        空閒埠 = CType(監聽.LocalEndpoint, Net.IPEndPoint).Port
+        監聽.Stop()
+    End Function
 
     Private Function 開啟的視窗() As List(Of Form)
         Try
