@@ -241,6 +241,9 @@ Partial Public Class 主畫面_股票通
         Me.批次加入.Visible() = True
         Me.關閉退出.Visible() = True
         Me.投資組合顯示.Visible = True
+        ' Under Mono the tab control 投資組合框 can end up stacked over the grid and buttons, so
+        ' they are brought back in front of it, the search panel last as the designer has it.
+        For Each 功能鈕 As Control In {新增股票, 修改股票, 刪除股票, 刪除全部, 更新股價, 批次加入, 關閉退出, 投資組合顯示, 個股查詢框, 個股查詢框1} : 功能鈕.BringToFront() : Next
     End Sub
     Public Sub CloseButton()
         Me.新增股票.Visible() = False
@@ -334,9 +337,9 @@ Partial Public Class 主畫面_股票通
         Dim LoopStep As Integer
         Dim ACount As Integer
         If 依股票代號.Checked Then SortNote = " STOCK_ID"
-        If 依外資買超.Checked Then SortNote = " D1_INOUT"
-        If 依投信買超.Checked Then SortNote = " D2_INOUT"
-        If 依自營商買超.Checked Then SortNote = " D3_INOUT"
+        If 依外資買超.Checked Then SortNote = " D1_INOUT DESC"
+        If 依投信買超.Checked Then SortNote = " D2_INOUT DESC"
+        If 依自營商買超.Checked Then SortNote = " D3_INOUT DESC"
         資劵進出讀取進度條.Minimum = 0
         SQL = "SELECT COUNT(*) AS ACOUNT FROM STOCK_DATA WHERE STOCK_DATE = ?"
         CLList = New OleDbCommand(SQL, MyDataDB)
@@ -354,8 +357,7 @@ Partial Public Class 主畫面_股票通
         ' With no rows the previous Maximum is kept.
         If ACount > 0 Then 資劵進出讀取進度條.Maximum = ACount
         LockData.Close()
-        ' ORDER BY has no DESC, so the net buy columns sort from the lowest value up, and STOCK_ID
-        ' sorts ascending.
+        ' The net buy columns sort from the largest net buy down, and STOCK_ID sorts ascending.
         SQL = "SELECT * FROM STOCK_DATA WHERE STOCK_DATE = ?" & " ORDER BY " & Trim(SortNote)
         CLList = New OleDbCommand(SQL, MyDataDB)
         CLList.Parameters.AddWithValue("@STOCK_DATE", Trim(查詢日期.Text))

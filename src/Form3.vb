@@ -64,6 +64,12 @@ Partial Public Class 主畫面_股票通
         刪除股票.Enabled = True
         刪除全部.Enabled = True
         更新股價.Enabled = True
+
+        If 已註冊 = False Then
+            Me.Text = "股票通-股價資料管理系統 3.9(未註冊)"
+        Else
+            Me.Text = "股票通-股價資料管理系統 3.9"
+        End If
         ' After the reload, 股票代號 follows the row that is now current.
         If 投資組合顯示.Rows.Count > 0 Then
             Dim StockNum As String = Trim(投資組合顯示.Rows(投資組合顯示.CurrentCell.RowIndex).Cells("股票代號").Value)
@@ -605,7 +611,7 @@ Partial Public Class 主畫面_股票通
             cmd.ExecuteNonQuery()
             DataNum = DataNum - 1
         Loop
-        LoadStockList(CVal(投資組合代號.Text), Trim(StockNum))
+        LoadStockList(CVal(投資組合代號.Text), 0)
         Dim iny As Integer
         ' The moved entry's MAKE_NO has changed, so it is selected again by stock code.
         For iny = 0 To 投資組合顯示.RowCount - 1

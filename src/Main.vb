@@ -179,7 +179,7 @@ Partial Public Class 主畫面_股票通
         計算讀取日期 = ""
         count = 0
         ' Dates run newest first. The result is the date of the row after 低abcde rows. If there
-        ' are fewer rows it is the oldest date, and "" if there are none.
+        ' are no more rows than that it is "", so every row counts.
         SQL = "SELECT * FROM STOCK_RECORD WHERE STOCK_ID = ? ORDER BY STOCK_DATE DESC"
         資料庫 = New OleDb.OleDbCommand(SQL, DataDB)
         資料庫.Parameters.AddWithValue("STOCK_ID", Trim(股票代號))
@@ -193,6 +193,7 @@ Partial Public Class 主畫面_股票通
             End If
         Loop
         讀取資料庫.Close()
+        計算讀取日期 = ""
 
     End Function
 

@@ -452,6 +452,7 @@ Partial Public Class 主畫面_股票通
         ' Called after 中間分隔線.Top is restored, so the layout is worked out from the saved divider
         ' position.
         Call FormResize()
+        OpenButton()
 
         寄件者名稱 = Trim(GetSystemSet("寄件者名稱", "股票通"))
         寄件者信箱 = Trim(GetSystemSet("寄件者信箱", "sender@mail.example"))

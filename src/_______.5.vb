@@ -68,7 +68,7 @@ Partial Public Class 主畫面_股票通
 
         ' Reloading replaces the grid rows, so the moved stock is found again by its trimmed code
         ' and selected.
-        LoadStockList(CInt(CVal(投資組合代號.Text)), CLng(Trim(StockID)))
+        LoadStockList(CInt(CVal(投資組合代號.Text)), 0)
 
         Dim RowsCount As Integer
 
@@ -399,6 +399,7 @@ Partial Public Class 主畫面_股票通
     End Sub
 
     Private Sub 前往線上討論區_Click(sender As Object, e As EventArgs) Handles 前往線上討論區.Click
+        On Error Resume Next
         Process.Start("http://forum.example/index.php")
     End Sub
 

@@ -92,8 +92,8 @@ Partial Public Class 主畫面_股票通
         For i = 0 To 投資組合顯示.Rows.Count - 1
             t4 = Trim(投資組合顯示.Rows(i).Cells("股票代號").Value)
             If Trim(t4) <> "" Then
-                ' The cutoff date is computed once, from the first non-empty code, and reused for
-                ' every later row.
+                ' The cutoff date is taken from the first code that gives one and reused for every
+                ' later row; "" (too few rows) counts every row.
                 If Trim(t5) = "" Then t5 = 計算讀取日期(t4)
                 ' The comparison is strict, so records dated exactly on the cutoff are excluded.
                 SQL = "SELECT MAX(UP_PRICE) AS MAX_PRICE FROM STOCK_RECORD WHERE STOCK_ID = ? AND STOCK_DATE > ?"
@@ -101,7 +101,7 @@ Partial Public Class 主畫面_股票通
                 cm.Parameters.AddWithValue("@STOCK_ID", Trim(t4))
                 cm.Parameters.AddWithValue("@STOCK_DATE", Trim(t5))
                 Dim dr As OleDbDataReader = cm.ExecuteReader
-                If dr.Read Then t1 = CDbl(dr("MAX_PRICE"))
+                If dr.Read Then t1 = CVal(dr("MAX_PRICE"))
                 dr.Close()
 
                 SQL = "SELECT MIN(DN_RPICE) AS MIN_PRICE FROM STOCK_RECORD WHERE STOCK_ID = ? AND STOCK_DATE > ?"
@@ -109,7 +109,7 @@ Partial Public Class 主畫面_股票通
                 cm.Parameters.AddWithValue("@STOCK_ID", Trim(t4))
                 cm.Parameters.AddWithValue("@STOCK_DATE", Trim(t5))
                 dr = cm.ExecuteReader
-                If dr.Read Then t2 = CDbl(dr("MIN_PRICE"))
+                If dr.Read Then t2 = CVal(dr("MIN_PRICE"))
                 dr.Close()
 
                 ' The five fields are zeroed for each row before abcde receives this row's max and

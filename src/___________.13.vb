@@ -18,6 +18,7 @@ Public Class 資料庫_資料庫壓縮作業
         ' These connections are closed first because the files cannot be renamed or compacted
         ' while open.
         DataDB.Close()
+        DataDB2.Close()
         MyDataDB.Close()
         MyDataDB2.Close()
         開始壓縮.Enabled = False
@@ -71,6 +72,8 @@ Public Class 資料庫_資料庫壓縮作業
             MyDataDB = New OleDb.OleDbConnection(conn)
         End If
         MyDataDB.Open()
+        MyDataDB2 = New OleDb.OleDbConnection(conn)
+        MyDataDB2.Open()
         MsgBox("資料庫壓縮作業已完成!", MsgBoxStyle.Information)
         開始壓縮.Enabled = True
         關閉退出.Enabled = True

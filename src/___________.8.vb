@@ -20,29 +20,29 @@ Public Class 系統設定_自訂連結設定
     End Sub
 
     ''' <summary>
-    ''' Keys never saved fall back to these defaults; only link 1 has a preset title and URL.
+    ''' Keys never saved fall back to the titles and URLs the main window shows and opens for them.
     ''' </summary>
     Private Sub 系統設定_自訂連結設定_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         自訂連結1標題.Text = GetSystemSet("自訂連結1標題", "當日行情")
         自訂連結1連結.Text = GetSystemSet("自訂連結1連結", "http://tw.stock.yahoo.com/q/q?s=股票代號")
-        自訂連結2標題.Text = GetSystemSet("自訂連結2標題", "未設定")
-        自訂連結2連結.Text = GetSystemSet("自訂連結2連結", "")
-        自訂連結3標題.Text = GetSystemSet("自訂連結3標題", "未設定")
-        自訂連結3連結.Text = GetSystemSet("自訂連結3連結", "")
-        自訂連結4標題.Text = GetSystemSet("自訂連結4標題", "未設定")
-        自訂連結4連結.Text = GetSystemSet("自訂連結4連結", "")
-        自訂連結5標題.Text = GetSystemSet("自訂連結5標題", "未設定")
-        自訂連結5連結.Text = GetSystemSet("自訂連結5連結", "")
-        自訂連結6標題.Text = GetSystemSet("自訂連結6標題", "未設定")
-        自訂連結6連結.Text = GetSystemSet("自訂連結6連結", "")
-        自訂連結7標題.Text = GetSystemSet("自訂連結7標題", "未設定")
-        自訂連結7連結.Text = GetSystemSet("自訂連結7連結", "")
-        自訂連結8標題.Text = GetSystemSet("自訂連結8標題", "未設定")
-        自訂連結8連結.Text = GetSystemSet("自訂連結8連結", "")
-        自訂連結9標題.Text = GetSystemSet("自訂連結9標題", "未設定")
-        自訂連結9連結.Text = GetSystemSet("自訂連結9連結", "")
-        自訂連結10標題.Text = GetSystemSet("自訂連結10標題", "未設定")
-        自訂連結10連結.Text = GetSystemSet("自訂連結10連結", "")
+        自訂連結2標題.Text = GetSystemSet("自訂連結2標題", "大盤走勢")
+        自訂連結2連結.Text = GetSystemSet("自訂連結2連結", "http://tw.stock.yahoo.com/")
+        自訂連結3標題.Text = GetSystemSet("自訂連結3標題", "法人進出")
+        自訂連結3連結.Text = GetSystemSet("自訂連結3連結", "http://www.netstock.net/pf/n2/legal.phtml?Broker=&User=&Key=&sno=股票代號&submit=%ACd%B8%DF")
+        自訂連結4標題.Text = GetSystemSet("自訂連結4標題", "營收盈餘")
+        自訂連結4連結.Text = GetSystemSet("自訂連結4連結", "http://www.fortunengine.com.tw/stock/company/income.cfm?scode=股票代號")
+        自訂連結5標題.Text = GetSystemSet("自訂連結5標題", "財務報告")
+        自訂連結5連結.Text = GetSystemSet("自訂連結5連結", "http://tw.stock.yahoo.com/d/s/company_股票代號.html")
+        自訂連結6標題.Text = GetSystemSet("自訂連結6標題", "盤後資訊")
+        自訂連結6連結.Text = GetSystemSet("自訂連結6連結", "http://demand.polaris.com.tw/Z/ZC/ZCA/ZCA_股票代號.ASP.HTM")
+        自訂連結7標題.Text = GetSystemSet("自訂連結7標題", "個股月營收")
+        自訂連結7連結.Text = GetSystemSet("自訂連結7連結", "http://stockchannel.sinotrade.com.tw/z/zc/zch/zch_股票代號.djhtm")
+        自訂連結8標題.Text = GetSystemSet("自訂連結8標題", "投資組合")
+        自訂連結8連結.Text = GetSystemSet("自訂連結8連結", "http://tw.stock.yahoo.com/pf/mypf")
+        自訂連結9標題.Text = GetSystemSet("自訂連結9標題", "支撐與壓力")
+        自訂連結9連結.Text = GetSystemSet("自訂連結9連結", "http://www.fortunengine.com.tw/stock/company/sup_res.cfm?scode=股票代號")
+        自訂連結10標題.Text = GetSystemSet("自訂連結10標題", "美股ADR")
+        自訂連結10連結.Text = GetSystemSet("自訂連結10連結", "http://www10.masterlink.com.tw/z/ze/zer/zer_EC000020.asp.htm")
     End Sub
 
     ''' <summary>

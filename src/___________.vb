@@ -130,13 +130,16 @@ Public Class 投資組合_批次加入股票
         投資組合4 = GetSystemSet("投資組合4標題", "投資組合4") & "  "
         投資組合5 = GetSystemSet("投資組合5標題", "投資組合5") & "  "
 
-        ' Only five portfolios are listed, so SelectedIndex + 1 is always 1 to 5.
+        ' All eight portfolios are listed, so SelectedIndex + 1 is always 1 to 8.
         Me.投資組合.Items.Clear()
         Me.投資組合.Items.Add(投資組合1)
         Me.投資組合.Items.Add(投資組合2)
         Me.投資組合.Items.Add(投資組合3)
         Me.投資組合.Items.Add(投資組合4)
         Me.投資組合.Items.Add(投資組合5)
+        Me.投資組合.Items.Add(GetSystemSet("投資組合6標題", "投資組合6") & "  ")
+        Me.投資組合.Items.Add(GetSystemSet("投資組合7標題", "投資組合7") & "  ")
+        Me.投資組合.Items.Add(GetSystemSet("投資組合8標題", "投資組合8") & "  ")
         投資組合.SelectedIndex = 0
         投資組合.SelectedIndex = CVal(主畫面_股票通.投資組合代號.Text) - 1
 

@@ -190,10 +190,11 @@ Public Class 股票管理_股票買賣修改視窗
     End Sub
 
     ''' <summary>
-    ''' Activated fires every time the form regains focus, including after the lot dialog closes.
+    ''' Activated fires every time the form regains focus, including after the lot dialog closes;
+    ''' Shown covers the first showing, as Mono raises no Activated without a window manager.
     ''' Holdings are then recomputed from the database.
     ''' </summary>
-    Private Sub 股票管理_股票買賣修改視窗_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub 股票管理_股票買賣修改視窗_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
         計算庫存數量()
     End Sub
 
@@ -381,12 +382,13 @@ Public Class 股票管理_股票買賣修改視窗
                 INQUANTY = dr1("IN_QUANTY")
             End If
 
-            ' This sums sold quantities for the whole stock code, not per lot. It leaves out the
+            ' This sums sold quantities of the chosen lot. It leaves out the
             ' row being edited so that row's old quantity does not count against itself.
-            SQL = "SELECT SUM(OUT_QUANTY) AS AOUT_QUANTY FROM STOCK_DATA WHERE (STOCK_CLASS = '賣出' OR STOCK_CLASS = '除息') AND STOCK_ID = ? AND INOUT_SLIPNO <> ?"
+            SQL = "SELECT SUM(OUT_QUANTY) AS AOUT_QUANTY FROM STOCK_DATA WHERE (STOCK_CLASS = '賣出' OR STOCK_CLASS = '除息') AND STOCK_ID = ? AND INOUT_SLIPNO <> ? AND OUT_SLIPNO = ?"
             Dim cmd2 As New OleDb.OleDbCommand(SQL, DataDB2)
             cmd2.Parameters.AddWithValue("@STOCK_ID", Trim(股票代號.Text))
             cmd2.Parameters.AddWithValue("@INOUT_SLIPNO", Trim(交易單號記錄.Text))
+            cmd2.Parameters.AddWithValue("@OUT_SLIPNO", Trim(買進單號.Text))
             Dim dr2 As OleDb.OleDbDataReader = cmd2.ExecuteReader
 
 

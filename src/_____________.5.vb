@@ -33,12 +33,13 @@ Public Class 記錄管理_刪除所有股價記錄
 
     Public Sub 資料庫壓縮()
         On Error GoTo ComError
-        ' Jet can only compact a closed file into a new path, so all three connections are closed
+        ' Jet can only compact a closed file into a new path, so all four connections are closed
         ' first and each file is compacted from a renamed copy back to its own name.
         Dim Workspace As New DBEngine
         DataDB.Close()
         DataDB2.Close()
         MyDataDB.Close()
+        MyDataDB2.Close()
         Text = "資料庫正再壓縮中請梢後......"
         AppPath = Trim(Application.StartupPath)
         ' StartupPath may or may not end in a backslash; both branches give the same paths, e.g.
@@ -85,6 +86,8 @@ Public Class 記錄管理_刪除所有股價記錄
         End If
         MyDataDB = New OleDbConnection(conn)
         MyDataDB.Open()
+        MyDataDB2 = New OleDbConnection(conn)
+        MyDataDB2.Open()
         Close() : Dispose()
         Exit Sub
 ComError:
@@ -100,5 +103,7 @@ ComError:
         End If
         MyDataDB = New OleDbConnection(conn)
         MyDataDB.Open()
+        MyDataDB2 = New OleDbConnection(conn)
+        MyDataDB2.Open()
     End Sub
 End Class

@@ -76,7 +76,7 @@ Public Module 程式
     ''' Starts something that opens a modal window, and returns at once.
     ''' </summary>
     Public Sub 開始(ByVal 動作 As Action)
-        主畫面.BeginInvoke(動作)
+        點按(動作)
     End Sub
 
     Public Function 等待(ByVal 條件 As Func(Of Boolean), Optional ByVal 秒 As Integer = 30) As Boolean
@@ -184,6 +184,7 @@ Public Module 程式
     ''' </summary>
     Public Sub 啟動行情伺服器(ByVal 資料檔 As String)
         If 行情伺服器 IsNot Nothing AndAlso Not 行情伺服器.HasExited Then 行情伺服器.Kill() : 行情伺服器.WaitForExit()
+        If 行情伺服器 Is Nothing Then AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Not 行情伺服器.HasExited Then 行情伺服器.Kill()
         行情伺服器 = Process.Start(New ProcessStartInfo("mono", """" & IO.Path.Combine(專案目錄, "stubs/MarketData/bin/Debug/net48/MarketData.exe") & """ " & 行情伺服器埠 & " """ & IO.Path.Combine(程式目錄, "data", 資料檔) & """") With {.UseShellExecute = False})
         Dim 期限 = Now.AddSeconds(20)
         Do
@@ -196,5 +197,48 @@ Public Module 程式
                 Thread.Sleep(200)
             End Try
         Loop
+    End Sub
+
+    ''' <summary>
+    ''' The settings table as it is now, for 還原設定 to put back after a test that changes settings.
+    ''' </summary>
+    Public Function 設定快照() As DataTable
+        Return 查詢("StockData.mdb", "SELECT SET_NAME, SET_VALUE FROM SYSTEM_SET")
+    End Function
+
+    Public Sub 還原設定(ByVal 快照 As DataTable)
+        執行("StockData.mdb", "DELETE FROM SYSTEM_SET")
+        For Each 列 As DataRow In 快照.Rows
+            執行("StockData.mdb", "INSERT INTO SYSTEM_SET (SET_NAME, SET_VALUE) VALUES (?, ?)", 列(0), 列(1))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Closes every open window but the main one, topmost first: the dialogs and message boxes a
+    ''' failed test left open.
+    ''' </summary>
+    Public Sub 關閉對話框()
+        UI(Sub()
+               For Each f In 開啟的視窗().AsEnumerable().Reverse()
+                   If f IsNot 主畫面 AndAlso f.Visible Then f.Close()
+               Next
+           End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Like 開始, but the action runs from a timer tick that the message loop of the window on top
+    ''' dispatches, as a click is. A dialog that closes and disposes itself in an action run by Invoke
+    ''' can leave Mono's modal loop waiting on the destroyed window: ShowDialog does not return, and
+    ''' the next drop-down the program creates fails. Use it for buttons that close their window.
+    ''' </summary>
+    Public Sub 點按(ByVal 動作 As Action)
+        UI(Sub()
+               Dim 計時器 As New System.Windows.Forms.Timer With {.Interval = 1}
+               AddHandler 計時器.Tick, Sub()
+                                         計時器.Dispose()
+                                         動作()
+                                     End Sub
+               計時器.Start()
+           End Sub)
     End Sub
 End Module
