@@ -10,10 +10,6 @@ Public Class 記錄管理測試
         等待(Function() 其他視窗().Count = 0)
     End Sub
 
-    Private Function 列數(ByVal 資料庫 As String, ByVal 資料表 As String) As Long
-        Return 查詢(資料庫, "SELECT COUNT(*) FROM " & 資料表).Rows(0)(0)
-    End Function
-
     <Fact>
     Public Sub 歷始股價資料匯出匯入_日期範圍寫入CSV並讀回新增與更新且拒絕空檔名()
         啟動()
