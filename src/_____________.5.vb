@@ -88,7 +88,6 @@ Public Class 記錄管理_刪除所有股價記錄
         MyDataDB.Open()
         MyDataDB2 = New OleDbConnection(conn)
         MyDataDB2.Open()
-        Close() : Dispose()
         Exit Sub
 ComError:
         MsgBox(Err.Description)

@@ -75,7 +75,7 @@ Public Class 記錄管理_股票代碼維護作業
             ' The database row is deleted before the grid row. If ExecuteNonQuery throws, the grid
             ' is left unchanged.
             cm.ExecuteNonQuery()                                                                        '進行資料庫刪除指定資料
-            資料顯示.Rows.RemoveAt(資料顯示.CurrentCell.RowIndex)                                       '於資料顯示刪除所選資料
+            dv.Delete(資料顯示.CurrentCell.RowIndex)                                                    '於資料顯示刪除所選資料
         End If                                                                                          '結束是否要刪除資料畫面指令
     End Sub
 
