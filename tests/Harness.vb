@@ -214,8 +214,8 @@ Public Module 程式
     End Sub
 
     ''' <summary>
-    ''' Closes every open window but the main one, topmost first: the dialogs and message boxes a
-    ''' failed test left open.
+    ''' Closes every open window but the main one, topmost first, and waits until they are gone: the
+    ''' dialogs and message boxes a failed test left open.
     ''' </summary>
     Public Sub 關閉對話框()
         UI(Sub()
@@ -223,6 +223,7 @@ Public Module 程式
                    If f IsNot 主畫面 AndAlso f.Visible Then f.Close()
                Next
            End Sub)
+        等待(Function() Not 開啟的視窗().Any(Function(f) f IsNot 主畫面 AndAlso f.Visible))
     End Sub
 
     ''' <summary>
