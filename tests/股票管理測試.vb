@@ -211,7 +211,7 @@ Public Class 股票管理測試
                 Assert.Contains("2026/12/01 的 買進 2330 [台積電] 數量 2,000", 回答訊息(DialogResult.Yes))
                 Assert.Contains("連同賣出資料一同刪除", 回答訊息(第二次))
                 等待(Function() Application.OpenForms.Cast(Of Form).All(Function(f) f.GetType().Name <> "MessageBoxForm"))
-                Assert.Equal(If(第二次 = DialogResult.No, 2, 0), 查詢("StockData.mdb", "SELECT * FROM STOCK_DATA").Rows.Count)
+                Assert.True(等待(Function() 查詢("StockData.mdb", "SELECT * FROM STOCK_DATA").Rows.Count = If(第二次 = DialogResult.No, 2, 0)))
             Next
             Assert.Equal("投資損益合計", 格(帳, 0, "投資成本"))
         Finally
