@@ -7,7 +7,7 @@ Public Class 郵件通知測試
     End Sub
 
     Private Function 設定值(ByVal 名稱 As String) As String
-        Return 查詢("StockData.mdb", "SELECT SET_VALUE FROM SYSTEM_SET WHERE SET_NAME = ?", 名稱).Rows(0)(0)
+        Return 查詢("StockData.mdb", "SELECT SET_VALUE FROM SYSTEM_SET WHERE SET_NAME = ?", 名稱).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).FirstOrDefault()
     End Function
 
     <Fact>
@@ -21,7 +21,8 @@ Public Class 郵件通知測試
             Dim 設定 = 視窗(Of 股票通.系統設定_郵件寄送設定)()
             按下郵件通知(設定)
             Assert.Equal("未註冊版本無法使用此功能!", 回答訊息())
-            Assert.Equal({"False", "0"}, {CStr(UI(Function() 控制項(設定, "郵件通知").Checked)), 設定值("郵件通知")})
+            Assert.True(等待(Function() 設定值("郵件通知") = "0"))
+            Assert.False(UI(Function() 控制項(設定, "郵件通知").Checked))
             全域("已註冊") = True
             按下郵件通知(設定)
             Assert.True(等待(Function() 控制項(設定, "郵件通知").Checked))
