@@ -72,13 +72,6 @@ Public Module 程式
         主畫面.Invoke(動作)
     End Sub
 
-    ''' <summary>
-    ''' Starts something that opens a modal window, and returns at once.
-    ''' </summary>
-    Public Sub 開始(ByVal 動作 As Action)
-        點按(動作)
-    End Sub
-
     Public Function 等待(ByVal 條件 As Func(Of Boolean), Optional ByVal 秒 As Integer = 30) As Boolean
         Dim 期限 = Now.AddSeconds(秒)
         Do Until UI(條件)
@@ -227,12 +220,13 @@ Public Module 程式
     End Sub
 
     ''' <summary>
-    ''' Like 開始, but the action runs from a timer tick that the message loop of the window on top
-    ''' dispatches, as a click is. A dialog that closes and disposes itself in an action run by Invoke
-    ''' can leave Mono's modal loop waiting on the destroyed window: ShowDialog does not return, and
-    ''' the next drop-down the program creates fails. Use it for buttons that close their window.
+    ''' Starts something that opens or closes a modal window, and returns at once. The action runs
+    ''' from a timer tick that the message loop of the window on top dispatches, as a click is. A
+    ''' dialog that closes and disposes itself in an action run by Invoke can leave Mono's modal loop
+    ''' waiting on the destroyed window: ShowDialog does not return, and the next drop-down the
+    ''' program creates fails.
     ''' </summary>
-    Public Sub 點按(ByVal 動作 As Action)
+    Public Sub 開始(ByVal 動作 As Action)
         UI(Sub()
                Dim 計時器 As New System.Windows.Forms.Timer With {.Interval = 1}
                AddHandler 計時器.Tick, Sub()

@@ -31,7 +31,7 @@ Public Class 條件選股測試
             Assert.Equal("股票資料加入到投資組合 投資組合2 完成!", 回答訊息())
             Assert.Equal({New Object() {2L, 1.0, "6488"}, New Object() {2L, 2.0, "2330"}}, 查詢("StockData.mdb", "SELECT DATA_NO, MAKE_NO, STOCK_ID FROM STOCK_POTRFOLIO ORDER BY MAKE_NO").Rows.Cast(Of DataRow).Select(Function(r) r.ItemArray))
         Finally
-            點按(Sub() 控制項(選股, "關閉退出").PerformClick())
+            開始(Sub() 控制項(選股, "關閉退出").PerformClick())
         End Try
         Assert.True(等待(Function() 選股.IsDisposed))
         ' The portfolio tab 條件選股 opens the same window; no stock closes at 2000 or more.
@@ -42,7 +42,7 @@ Public Class 條件選股測試
             開始(Sub() 控制項(選股, "加到投資組合").PerformClick())
             Assert.Equal("沒有股價資料可供加入到投資組合中!", 回答訊息())
         Finally
-            點按(Sub() 控制項(選股, "關閉退出").PerformClick())
+            開始(Sub() 控制項(選股, "關閉退出").PerformClick())
         End Try
         Assert.True(等待(Function() 選股.IsDisposed))
         Assert.True(等待(Function() 控制項(主畫面, "投資組合框").SelectedIndex = 0))

@@ -38,7 +38,7 @@ Public Class 網頁資料測試
         開始(Sub() 控制項(主畫面, 選單).PerformClick())
         Dim 更新視窗 = 視窗(Of T)()
         Dim 更新 = Function(起始 As String) As String
-                     點按(Sub()
+                     開始(Sub()
                             控制項(更新視窗, "起始日期").Text = 起始
                             控制項(更新視窗, "終止日期").Text = "2026/12/02"
                             控制項(更新視窗, "開始更新").PerformClick()
@@ -53,7 +53,7 @@ Public Class 網頁資料測試
             Assert.True(等待(Function() 更新視窗.IsDisposed))
         Finally
             全域("已註冊") = False
-            點按(Sub() If 更新視窗.Visible Then 控制項(更新視窗, "關閉退出").PerformClick())
+            開始(Sub() If 更新視窗.Visible Then 控制項(更新視窗, "關閉退出").PerformClick())
         End Try
     End Sub
 
@@ -101,11 +101,11 @@ Public Class 網頁資料測試
             開始(Sub() 控制項(主畫面, "下載最新股票代碼").PerformClick())
             Dim 下載視窗 = 視窗(Of 股票通.記錄管理_下載最新股票代碼)()
             Try
-                點按(Sub() 控制項(下載視窗, "開始更新").PerformClick())
+                開始(Sub() 控制項(下載視窗, "開始更新").PerformClick())
                 Assert.Equal("股票代碼下載完成!", 回答訊息())
                 Assert.True(等待(Function() 下載視窗.IsDisposed))
             Finally
-                點按(Sub() If 下載視窗.Visible Then 控制項(下載視窗, "關閉退出").PerformClick())
+                開始(Sub() If 下載視窗.Visible Then 控制項(下載視窗, "關閉退出").PerformClick())
             End Try
         Next
         Dim 預期 = {New Object() {"2330", "台灣積體電路"}, New Object() {"5347", "世界"}}
@@ -115,7 +115,7 @@ Public Class 網頁資料測試
         Try
             Assert.Equal(預期, UI(Function() CType(控制項(維護, "資料顯示"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) New Object() {r.Cells(0).Value, r.Cells(1).Value}).ToArray()))
         Finally
-            點按(Sub() 控制項(維護, "關閉退出").PerformClick())
+            開始(Sub() 控制項(維護, "關閉退出").PerformClick())
         End Try
         Assert.True(等待(Function() 維護.IsDisposed))
     End Sub

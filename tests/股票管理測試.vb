@@ -11,7 +11,7 @@ Public Class 股票管理測試
     End Sub
 
     Friend Shared Function 按下關閉(ByVal 視窗 As Form, ByVal 按鈕 As String) As Boolean
-        點按(Sub() 控制項(視窗, 按鈕).PerformClick())
+        開始(Sub() 控制項(視窗, 按鈕).PerformClick())
         Return 等待(Function() Not 視窗.Visible, 5)
     End Function
 
