@@ -106,7 +106,7 @@ Partial Public Class 主畫面_股票通
         LockData.Close()
         ' The row keeps its MAKE_NO in the new portfolio. The grid row is removed directly instead
         ' of the list being reloaded.
-        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 1 WHERE STOCK_ID = ?" & " AND MAKE_NO = " & Str(IDNo)
+        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 1 WHERE STOCK_ID = ?" & " AND MAKE_NO = " & Str(IDNo) & " AND DATA_NO = " & 投資組合代號.Text
         CLList = New OleDbCommand(SQL, DataDB)
         CLList.Parameters.AddWithValue("@STOCK_ID", Trim(StockID))
         CLList.ExecuteNonQuery()
@@ -130,7 +130,7 @@ Partial Public Class 主畫面_股票通
             Exit Sub
         End If
         LockData.Close()
-        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 2 WHERE STOCK_ID = ?" & " AND MAKE_NO = " & Str(IDNo)
+        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 2 WHERE STOCK_ID = ?" & " AND MAKE_NO = " & Str(IDNo) & " AND DATA_NO = " & 投資組合代號.Text
         CLList = New OleDbCommand(SQL, DataDB)
         CLList.Parameters.AddWithValue("@STOCK_ID", Trim(StockID))
         CLList.ExecuteNonQuery()
@@ -154,7 +154,7 @@ Partial Public Class 主畫面_股票通
             Exit Sub
         End If
         LockData.Close()
-        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 3 WHERE STOCK_ID = ?" & " AND MAKE_NO = " & Str(IDNo)
+        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 3 WHERE STOCK_ID = ?" & " AND MAKE_NO = " & Str(IDNo) & " AND DATA_NO = " & 投資組合代號.Text
         CLList = New OleDbCommand(SQL, DataDB)
         CLList.Parameters.AddWithValue("@STOCK_ID", Trim(StockID))
         CLList.ExecuteNonQuery()
@@ -178,7 +178,7 @@ Partial Public Class 主畫面_股票通
             Exit Sub
         End If
         LockData.Close()
-        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 4 WHERE STOCK_ID = ?" & " AND MAKE_NO = " & Str(IDNo)
+        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 4 WHERE STOCK_ID = ?" & " AND MAKE_NO = " & Str(IDNo) & " AND DATA_NO = " & 投資組合代號.Text
         CLList = New OleDbCommand(SQL, DataDB)
         CLList.Parameters.AddWithValue("@STOCK_ID", Trim(StockID))
         CLList.ExecuteNonQuery()
@@ -202,7 +202,7 @@ Partial Public Class 主畫面_股票通
             Exit Sub
         End If
         LockData.Close()
-        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 5 WHERE STOCK_ID = ?" & " AND MAKE_NO = " & Str(IDNo)
+        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 5 WHERE STOCK_ID = ?" & " AND MAKE_NO = " & Str(IDNo) & " AND DATA_NO = " & 投資組合代號.Text
         CLList = New OleDbCommand(SQL, DataDB)
         CLList.Parameters.AddWithValue("@STOCK_ID", Trim(StockID))
         CLList.ExecuteNonQuery()

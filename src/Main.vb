@@ -27,9 +27,10 @@ Partial Public Class 主畫面_股票通
                    " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", vbInformation)
         Else
             讀取資料庫.Close()
-            ' MAKE_NO narrows the update to the selected row, so the same code held in other
-            ' portfolios stays where it is. Str adds a leading space, e.g. Str(12) gives " 12".
-            SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 8 WHERE STOCK_ID = ? AND MAKE_NO = " & Str(控制碼)
+            ' MAKE_NO and the current portfolio narrow the update to the selected row, so the same
+            ' code held in other portfolios stays where it is. Str adds a leading space, e.g. Str(12)
+            ' gives " 12".
+            SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 8 WHERE STOCK_ID = ? AND MAKE_NO = " & Str(控制碼) & " AND DATA_NO = " & 投資組合代號.Text
             資料庫 = New OleDb.OleDbCommand(SQL, DataDB)
             資料庫.Parameters.AddWithValue("STOCK_ID", Trim(股票代號))
             資料庫.ExecuteNonQuery()

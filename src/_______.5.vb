@@ -498,7 +498,7 @@ Partial Public Class 主畫面_股票通
         DataBaseReader.Close()
 
         ' Only DATA_NO changes, so the row keeps its MAKE_NO in the new portfolio.
-        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 6 WHERE STOCK_ID = ? AND MAKE_NO = " & Str(MakeNO)
+        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 6 WHERE STOCK_ID = ? AND MAKE_NO = " & Str(MakeNO) & " AND DATA_NO = " & 投資組合代號.Text
         DataBaseCommand = New OleDbCommand(SQL, DataDB)
         DataBaseCommand.Parameters.AddWithValue("@STOCK_ID", Trim(StockID))
         DataBaseCommand.ExecuteNonQuery()
@@ -532,7 +532,7 @@ Partial Public Class 主畫面_股票通
         End If
         DataBaseReader.Close()
 
-        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 7 WHERE STOCK_ID = ? AND MAKE_NO = " & Str(MakeNO)
+        SQL = "UPDATE STOCK_POTRFOLIO SET DATA_NO = 7 WHERE STOCK_ID = ? AND MAKE_NO = " & Str(MakeNO) & " AND DATA_NO = " & 投資組合代號.Text
         DataBaseCommand = New OleDbCommand(SQL, DataDB)
         DataBaseCommand.Parameters.AddWithValue("@STOCK_ID", Trim(StockID))
         DataBaseCommand.ExecuteNonQuery()

@@ -175,6 +175,8 @@ Public Class 主畫面投資組合測試
         Next
         加入(1, 4, "03001P")
         加入(2, 5, "1102")
+        ' After the reordering 1101 has MAKE_NO 4 in 投資組合1 too; only the selected row moves.
+        加入(3, 4, "1101")
         UI(Sub() 主畫面.LoadStockList(1, 0))
         Dim 選單 As ContextMenuStrip = 控制項(主畫面, "右鍵功能表")
         Dim 按 = Sub(列 As Integer, 項目 As String)
@@ -203,6 +205,7 @@ Public Class 主畫面投資組合測試
             按(3, "移動到投資組合2")
             Assert.Equal("1102,03001P,1103", 代號順序(1))
             Assert.Equal("1101,1102", 代號順序(2))
+            Assert.Equal("1101", 代號順序(3))
             Assert.Equal("1102,03001P,1103,", String.Join(",", Enumerable.Range(0, UI(Function() 表.Rows.Count)).Select(Function(列) 格(列, "股票代號"))))
         Finally
             UI(Sub() 選單.Close())
