@@ -261,8 +261,8 @@ Partial Public Class 主畫面_股票通
         自動更新股價時間計時 = 0
 
         If 投資組合顯示.Rows.Count > 0 Then
-            ' RunWorkerAsync returns at once, so this reload can show prices from before the
-            ' refresh completes.
+            ' RunWorkerAsync returns at once, so this reload shows the prices from before the
+            ' refresh; the worker's completion handler reloads the list with the new ones.
             LoadStockList(CVal(投資組合代號.Text), CVal(投資組合顯示.Rows(投資組合顯示.CurrentCell.RowIndex).Cells("MAKE_NO").Value))
         End If
 

@@ -496,7 +496,8 @@ Partial Public Class 主畫面_股票通
 
                 讀取上市大盤()
                 自動更新股價時間計時 = 0
-                ' This reload runs straight away and does not wait for the background worker.
+                ' This reload runs straight away; the worker's completion handler reloads the list
+                ' again with the new prices.
                 If 投資組合顯示.Rows.Count > 0 Then
                     DataNum = CVal(投資組合顯示.Rows(投資組合顯示.CurrentCell.RowIndex).Cells("MAKE_NO").Value)
                     LoadStockList(CVal(投資組合代號.Text), DataNum)

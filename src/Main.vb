@@ -103,12 +103,13 @@ Partial Public Class 主畫面_股票通
     '*************************************************************************
     '*  功能說明：　更新投資組合的股票資料完成時執行的動作。
     '*************************************************************************
-    Private Sub 背景更新投資組合股價資料_KIMO_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles 背景更新投資組合股價資料_KIMO.RunWorkerCompleted
+    Private Sub 背景更新投資組合股價資料_KIMO_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles 背景更新投資組合股價資料_KIMO.RunWorkerCompleted, 背景更新投資組合股價資料_HINET.RunWorkerCompleted
         ' Errors are passed over and the next statement runs, e.g. a missing current cell leaves
-        ' the label unchanged.
+        ' the list and the label unchanged.
         On Error Resume Next
 
         If 投資組合顯示.Rows.Count > 0 Then
+            LoadStockList(CVal(投資組合代號.Text), CVal(投資組合顯示.Rows(投資組合顯示.CurrentCell.RowIndex).Cells("MAKE_NO").Value))
             股票代號.Text = Trim(投資組合顯示.Rows(投資組合顯示.CurrentCell.RowIndex).Cells("股票代號").Value)
             Exit Sub
 

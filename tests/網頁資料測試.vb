@@ -7,6 +7,7 @@ Public Class 網頁資料測試
         啟動行情伺服器("網頁資料行情.csv")
         執行("StockData.mdb", "INSERT INTO STOCK_POTRFOLIO (DATA_NO, MAKE_NO, STOCK_ID, STOCK_NOTE) VALUES (1, 1, '2330', '台積電'), (1, 2, '5347', '世界'), (2, 3, '2330', '台積電')")
         UI(Sub() 主畫面.LoadStockList(1, 0))
+        Dim 目前股價 = Function(列 As Integer) UI(Function() CType(控制項(主畫面, "投資組合顯示"), DataGridView).Rows(列).Cells("目前股價").Value)
         Dim 股價 = Function() 查詢("StockData.mdb", "SELECT STOCK_ID, NOW_PRICE, STOCK_QUANTY FROM STOCK_POTRFOLIO ORDER BY MAKE_NO").Rows.Cast(Of DataRow).Select(Function(r) r.ItemArray).ToArray()
         Dim 預期 = {New Object() {"2330", 1090.0, 23896.0}, New Object() {"5347", 97.5, 10688.0}, New Object() {"2330", 1090.0, 23896.0}}
         Dim 設定 = 設定快照(), 原標題 = UI(Function() 主畫面.Text)
@@ -17,14 +18,19 @@ Public Class 網頁資料測試
                 執行("StockData.mdb", "INSERT OR REPLACE INTO SYSTEM_SET (SET_NAME, SET_VALUE) VALUES (?, ?)", "即時股價更新位置", 位置)
                 UI(Sub() 控制項(主畫面, "更新投資組合股價").PerformClick())
                 Assert.Equal(預期, 股價())
-                Assert.Equal("1,090.00", UI(Function() CType(控制項(主畫面, "投資組合顯示"), DataGridView).Rows(0).Cells("目前股價").Value))
+                Assert.Equal("1,090.00", 目前股價(0))
                 Assert.StartsWith("股票通-股價資料管理系統 3.9", UI(Function() 主畫面.Text))
             Next
-            ' The button updates in the background and shows the market index in the title.
-            執行("StockData.mdb", "UPDATE STOCK_POTRFOLIO SET NOW_PRICE = 0, STOCK_QUANTY = 0")
-            UI(Sub() 控制項(主畫面, "更新股價").PerformClick())
-            Assert.True(等待(Function() 股價().All(Function(r) CDbl(r(1)) > 0)))
-            Assert.Equal(預期, 股價())
+            ' The button updates in the background from each source, reloads the grid when it is
+            ' done, and shows the market index in the title.
+            For Each 位置 In {"HINET 理財網", "Yahoo 股市"}
+                執行("StockData.mdb", "UPDATE STOCK_POTRFOLIO SET NOW_PRICE = 0, STOCK_QUANTY = 0")
+                執行("StockData.mdb", "INSERT OR REPLACE INTO SYSTEM_SET (SET_NAME, SET_VALUE) VALUES (?, ?)", "即時股價更新位置", 位置)
+                UI(Sub() 控制項(主畫面, "更新股價").PerformClick())
+                Assert.True(等待(Function() 股價().All(Function(r) CDbl(r(1)) > 0)))
+                Assert.Equal(預期, 股價())
+                Assert.True(等待(Function() 目前股價(0) = "1,090.00" And 目前股價(1) = "97.50"))
+            Next
             Assert.EndsWith("上市大盤：26,976.56 點  + 92.95 點 成交量 4,095.08億", UI(Function() 主畫面.Text))
         Finally
             還原設定(設定)
