@@ -84,8 +84,9 @@ Public Class 統計報表測試
                 Thread.Sleep(500)
             Next
             Assert.NotNull(內容)
+            ' pdftotext may put a space between a half-width and a full-width glyph ("2317- 鴻海").
             For Each 字 In {"股票交易明細表", "頁數：1", "股票代號-名稱", "報酬率", "2317-鴻海", "2330-台積電", "59,734", "32,505"}
-                Assert.Contains(字, 內容)
+                Assert.Contains(字, Replace(內容, " ", ""))
             Next
         Finally
             股票管理測試.關閉(表)
