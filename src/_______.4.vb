@@ -31,7 +31,9 @@ Partial Public Class 主畫面_股票通
 
         '佔存點顯示
         投資組合顯示.Rows.Clear()
-        While rd.Read
+        ' A failed query leaves rd Nothing; Read on it would fail and Resume Next would run the
+        ' loop body for ever.
+        While rd IsNot Nothing AndAlso rd.Read
             ' Only records dated before today count. Newest first, the first row is the previous
             ' close. When there is no record, the previous close is 0.
             SQL = "SELECT * FROM STOCK_RECORD WHERE STOCK_ID = ?" + " AND STOCK_DATE < " + "'" + GetNowDate() + "'" + " ORDER BY STOCK_DATE DESC"
@@ -232,9 +234,8 @@ Partial Public Class 主畫面_股票通
 
 
         If 投資組合顯示.Rows.Count > 0 Then
-            ' The stock shown is taken from whichever row is current after the grid has been
-            ' refilled.
-            stock_id = Trim(投資組合顯示.Rows(投資組合顯示.CurrentCell.RowIndex).Cells("股票代號").Value)
+            ' The stock shown is taken from the row with the requested MAKE_NO, or the first row.
+            stock_id = Trim(投資組合顯示.Rows(FindID).Cells("股票代號").Value)
             股票代號.Text = Trim(stock_id)
             If 更新股價.Enabled = True Then
 
@@ -254,7 +255,7 @@ Partial Public Class 主畫面_股票通
         End If
 
         If FindID <> 0 Then
-            投資組合顯示.Rows(FindID).Cells(1).Selected = True
+            投資組合顯示.CurrentCell = 投資組合顯示.Rows(FindID).Cells(1)
         End If
         股票代號記錄.Text = stock_id
 

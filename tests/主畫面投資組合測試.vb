@@ -105,7 +105,11 @@ Public Class 主畫面投資組合測試
         End Try
         Assert.Equal({"宏達電子", "35.00", "2,000"}, {"股票名稱", "停損點", "買進股數"}.Select(Function(欄) 格(1, 欄)).ToArray())
         Assert.Equal({"宏達電子", 35.0, 2000.0}, 查詢("StockData.mdb", "SELECT STOCK_NOTE, DN_PRICE, IN_QUANTY FROM STOCK_POTRFOLIO WHERE STOCK_ID = '2498'").Rows(0).ItemArray)
-        開始(Sub() GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(表, {New DataGridViewCellEventArgs(1, 0)}))
+        ' A double click first makes the clicked row current, as its first click does.
+        開始(Sub()
+               表.CurrentCell = 表.Rows(0).Cells("股票代號")
+               GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(表, {New DataGridViewCellEventArgs(1, 0)})
+           End Sub)
         Dim 雙擊 = 視窗(Of 股票通.投資組合_股票修改視窗)()
         Try
             Assert.Equal("2330", UI(Function() 控制項(雙擊, "股票代號").Text))
@@ -210,5 +214,15 @@ Public Class 主畫面投資組合測試
         Finally
             UI(Sub() 選單.Close())
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub 重新載入_選回指定序號的列並顯示其代號()
+        啟動()
+        清空資料()
+        加入(1, 1, "2330")
+        加入(1, 2, "2498")
+        UI(Sub() 主畫面.LoadStockList(1, 2))
+        Assert.Equal({"2498", "1"}, UI(Function() {控制項(主畫面, "股票代號").Text, CStr(表.CurrentCell.RowIndex)}))
     End Sub
 End Class
