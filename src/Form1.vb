@@ -61,11 +61,12 @@ Partial Public Class 主畫面_股票通
         CLList = New OleDbCommand(SQL, DataDB)
         LockData = CLList.ExecuteReader()
         Do While LockData.Read
-            ' Rows are renumbered 1, 2, 3 in ascending order. Each new number is then no greater
-            ' than the old one, so an update never matches a row still to be read, provided the
-            ' stored numbers are distinct and at least 1. Example: 1, 3, 3.5 becomes 1, 2, 3.
-            SQL = "UPDATE STOCK_POTRFOLIO SET MAKE_NO = " & Str(IDNo) & " WHERE MAKE_NO = " & Str(LockData("MAKE_NO")) & " AND DATA_NO = " & 投資組合代號.Text
+            ' Rows are renumbered 1, 2, 3 in ascending order. Each update matches the code as well
+            ' as the number, so it changes only the row just read, even where a stock moved in
+            ' from another portfolio shares its number. Example: 1, 3, 3.5 becomes 1, 2, 3.
+            SQL = "UPDATE STOCK_POTRFOLIO SET MAKE_NO = " & Str(IDNo) & " WHERE MAKE_NO = " & Str(LockData("MAKE_NO")) & " AND DATA_NO = " & 投資組合代號.Text & " AND STOCK_ID = ?"
             CLList = New OleDbCommand(SQL, DataDB)
+            CLList.Parameters.AddWithValue("@STOCK_ID", LockData("STOCK_ID"))
             CLList.ExecuteNonQuery()
             IDNo = IDNo + 1
         Loop

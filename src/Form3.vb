@@ -604,11 +604,12 @@ Partial Public Class 主畫面_股票通
         cmd = New OleDbCommand(SQL, DataDB)
         daoRs = cmd.ExecuteReader()
         Do While daoRs.Read() <> False
-            ' Rows are found by their current MAKE_NO, so MAKE_NO must be unique within a
-            ' portfolio. Walking from the highest value down leaves the numbers as 1 to N with no
-            ' gaps.
-            SQL = "UPDATE STOCK_POTRFOLIO SET MAKE_NO = " & Str(DataNum) & " WHERE MAKE_NO = " & Str(daoRs!MAKE_NO) & " AND DATA_NO = " & 投資組合代號.Text
+            ' Rows are found by their current MAKE_NO and code, so two rows sharing a number each
+            ' get their own. Walking from the highest value down leaves the numbers as 1 to N with
+            ' no gaps.
+            SQL = "UPDATE STOCK_POTRFOLIO SET MAKE_NO = " & Str(DataNum) & " WHERE MAKE_NO = " & Str(daoRs!MAKE_NO) & " AND DATA_NO = " & 投資組合代號.Text & " AND STOCK_ID = ?"
             cmd = New OleDbCommand(SQL, DataDB)
+            cmd.Parameters.AddWithValue("@STOCK_ID", daoRs!STOCK_ID)
             cmd.ExecuteNonQuery()
             DataNum = DataNum - 1
         Loop

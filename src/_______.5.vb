@@ -58,10 +58,11 @@ Partial Public Class 主畫面_股票通
         DataBaseCommand = New Data.OleDb.OleDbCommand(SQL, DataDB)
         DataBaseReader_投資組合股票 = DataBaseCommand.ExecuteReader()
         While DataBaseReader_投資組合股票.Read = True
-            ' Rows are matched by MAKE_NO within the portfolio, so two rows sharing a number would
-            ' both take the same new number.
-            SQL = "UPDATE STOCK_POTRFOLIO SET MAKE_NO = " & Str(MakeNO) & " WHERE MAKE_NO = " & Str(DataBaseReader_投資組合股票("MAKE_NO")) & " AND DATA_NO = " & 投資組合代號.Text
+            ' Rows are matched by MAKE_NO and code within the portfolio, so two rows sharing a
+            ' number each take their own new number.
+            SQL = "UPDATE STOCK_POTRFOLIO SET MAKE_NO = " & Str(MakeNO) & " WHERE MAKE_NO = " & Str(DataBaseReader_投資組合股票("MAKE_NO")) & " AND DATA_NO = " & 投資組合代號.Text & " AND STOCK_ID = ?"
             DataBaseCommand = New Data.OleDb.OleDbCommand(SQL, DataDB)
+            DataBaseCommand.Parameters.AddWithValue("@STOCK_ID", DataBaseReader_投資組合股票("STOCK_ID"))
             DataBaseCommand.ExecuteNonQuery()
             MakeNO = MakeNO - 1
         End While
@@ -142,8 +143,9 @@ Partial Public Class 主畫面_股票通
         DataBaseCommand = New Data.OleDb.OleDbCommand(SQL, DataDB)
         DataBaseReader = DataBaseCommand.ExecuteReader()
         While DataBaseReader.Read = True
-            SQL = "UPDATE STOCK_POTRFOLIO SET MAKE_NO = " & Str(MakeNO) & " WHERE MAKE_NO = " & Str(DataBaseReader("MAKE_NO")) & " AND DATA_NO = " & 投資組合代號.Text
+            SQL = "UPDATE STOCK_POTRFOLIO SET MAKE_NO = " & Str(MakeNO) & " WHERE MAKE_NO = " & Str(DataBaseReader("MAKE_NO")) & " AND DATA_NO = " & 投資組合代號.Text & " AND STOCK_ID = ?"
             DataBaseCommand = New Data.OleDb.OleDbCommand(SQL, DataDB)
+            DataBaseCommand.Parameters.AddWithValue("@STOCK_ID", DataBaseReader("STOCK_ID"))
             DataBaseCommand.ExecuteNonQuery()
             MakeNO = MakeNO + 1
         End While

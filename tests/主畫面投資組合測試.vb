@@ -225,4 +225,29 @@ Public Class 主畫面投資組合測試
         UI(Sub() 主畫面.LoadStockList(1, 2))
         Assert.Equal({"2498", "1"}, UI(Function() {控制項(主畫面, "股票代號").Text, CStr(表.CurrentCell.RowIndex)}))
     End Sub
+
+    <Fact>
+    Public Sub 右鍵功能表_移入的股票與他列同序號時各列仍各自編號()
+        啟動()
+        Dim 選單 As ContextMenuStrip = 控制項(主畫面, "右鍵功能表")
+        Try
+            For Each 步 In {({"下移", 0, "1101", 3}), ({"上移", 3, "1103", 2}), ({"移到第一筆", 3, "1103", 1}), ({"移到最後筆", 0, "1101", 4})}
+                清空資料()
+                ' 2317 was moved in from another portfolio and kept its number 2, which 1102 has too.
+                For Each 列 In {({1, "1101"}), ({2, "1102"}), ({2, "2317"}), ({3, "1103"})}
+                    加入(1, 列(0), 列(1))
+                Next
+                UI(Sub() 主畫面.LoadStockList(1, 0))
+                右鍵(步(1))
+                UI(Sub()
+                       控制項(主畫面, 步(0)).PerformClick()
+                       選單.Close()
+                   End Sub)
+                Assert.Equal({1.0, 2.0, 3.0, 4.0}, 查詢("StockData.mdb", "SELECT MAKE_NO FROM STOCK_POTRFOLIO ORDER BY MAKE_NO").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))).ToArray())
+                Assert.Equal(CDbl(步(3)), CDbl(查詢("StockData.mdb", "SELECT MAKE_NO FROM STOCK_POTRFOLIO WHERE STOCK_ID = ?", 步(2)).Rows(0)(0)))
+            Next
+        Finally
+            UI(Sub() 選單.Close())
+        End Try
+    End Sub
 End Class
