@@ -313,7 +313,8 @@ Partial Public Class 主畫面_股票通
                             查詢個股代號.Text = Trim(DataBaseReader("STOCK_ID"))
                             查詢股票名稱.Text = Trim(DataBaseReader("STOCK_NOTE"))
                             DataBaseReader.Close()
-                            Exit Sub
+                            ' The exact code is taken, so the picker below is skipped.
+                            StockCount = 0
                         End If
                         DataBaseReader.Close()
                     End If

@@ -114,6 +114,30 @@ Public Class 主畫面功能測試
     End Sub
 
     <Fact>
+    Public Sub 查詢個股代號_完全符合的代號也符合他股時直接顯示()
+        啟動()
+        清空資料()
+        執行("StockData.mdb", "INSERT INTO STOCK_ID_DATA (STOCK_ID, STOCK_NOTE) VALUES ('2881','富邦金'), ('2881A','富邦特')")
+        執行("StockData.mdb", "INSERT INTO STOCK_RECORD (STOCK_ID, STOCK_DATE, END_PRICE) VALUES ('2881','2024/01/04',65)")
+        Dim 查詢個股代號 As TextBox = 控制項(主畫面, "查詢個股代號"), 查詢股票名稱 As Control = 控制項(主畫面, "查詢股票名稱")
+        Dim 歷史股價 As DataGridView = 控制項(主畫面, "歷史股價")
+        Try
+            UI(Sub()
+                   主畫面.LoadStockList(1, 0)
+                   查詢個股代號.Text = "2881"
+                   按鍵(查詢個股代號, WM_CHAR, 13)
+               End Sub)
+            Assert.Equal({"富邦金", "1"}, UI(Function() {查詢股票名稱.Text, CStr(歷史股價.Rows.Count)}))
+            Assert.Equal("2024/01/04 四", UI(Function() 歷史股價.Rows(0).Cells("日期").Value))
+        Finally
+            UI(Sub()
+                   查詢個股代號.Text = ""
+                   查詢股票名稱.Text = ""
+               End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 資劵進出查詢_列出查詢日期的資料並依所選方式排序()
         啟動()
         清空資料()
