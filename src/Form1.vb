@@ -30,8 +30,10 @@ Partial Public Class 主畫面_股票通
             NewIDNo = LockData("MAKE_NO") + 0.5
         Else
             ' No larger number means the row is already last, so nothing changes.
+            LockData.Close()
             Exit Sub
         End If
+        LockData.Close()
         ' Str always writes a period as the decimal separator, whatever the regional setting, so
         ' 3.5 reaches the SQL as " 3.5". Matching STOCK_ID, MAKE_NO and DATA_NO together limits
         ' the change to the selected row.
@@ -70,6 +72,7 @@ Partial Public Class 主畫面_股票通
             CLList.ExecuteNonQuery()
             IDNo = IDNo + 1
         Loop
+        LockData.Close()
         ' The grid is reloaded from the table and the moved stock is reselected by its code, so
         ' the selection follows it to its new place.
         LoadStockList(CInt(CVal(投資組合代號.Text)), 0)
@@ -101,7 +104,7 @@ Partial Public Class 主畫面_股票通
         LockData = CLList.ExecuteReader()
         If LockData.Read() Then
             LockData.Close()
-            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(0).Name) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", MsgBoxStyle.Information)
+            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(0).Text) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", MsgBoxStyle.Information)
             Exit Sub
         End If
         LockData.Close()
@@ -127,7 +130,7 @@ Partial Public Class 主畫面_股票通
         LockData = CLList.ExecuteReader()
         If LockData.Read() Then
             LockData.Close()
-            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(1).Name) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", MsgBoxStyle.Information)
+            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(1).Text) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", MsgBoxStyle.Information)
             Exit Sub
         End If
         LockData.Close()
@@ -151,7 +154,7 @@ Partial Public Class 主畫面_股票通
         LockData = CLList.ExecuteReader()
         If LockData.Read() Then
             LockData.Close()
-            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(2).Name) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", MsgBoxStyle.Information)
+            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(2).Text) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", MsgBoxStyle.Information)
             Exit Sub
         End If
         LockData.Close()
@@ -175,7 +178,7 @@ Partial Public Class 主畫面_股票通
         LockData = CLList.ExecuteReader()
         If LockData.Read() Then
             LockData.Close()
-            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(3).Name) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", MsgBoxStyle.Information)
+            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(3).Text) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", MsgBoxStyle.Information)
             Exit Sub
         End If
         LockData.Close()
@@ -199,7 +202,7 @@ Partial Public Class 主畫面_股票通
         LockData = CLList.ExecuteReader()
         If LockData.Read() Then
             LockData.Close()
-            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(4).Name) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", MsgBoxStyle.Information)
+            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(4).Text) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", MsgBoxStyle.Information)
             Exit Sub
         End If
         LockData.Close()

@@ -23,7 +23,7 @@ Partial Public Class 主畫面_股票通
         ' OleDb binds "?" by position, so the parameters must be added in the same order as the
         ' placeholders: start date, end date, then STOCK_ID.
         If (Len(Trim(起始日期.Text)) = 10) And (Len(Trim(終止日期.Text)) = 10) Then
-            CmdDB.Parameters.AddWithValue("?", 起始日期.Text)
+            CmdDB.Parameters.AddWithValue("?", Trim(起始日期.Text))
             CmdDB.Parameters.AddWithValue("?", Trim(終止日期.Text))
         End If
         CmdDB.Parameters.AddWithValue("?", Trim(STOCK_ID))

@@ -574,8 +574,10 @@ Partial Public Class 主畫面_股票通
         If daoRs.Read() Then
             Up_No = daoRs!MAKE_NO - 0.5
         Else
+            daoRs.Close()
             Exit Sub
         End If
+        daoRs.Close()
         ' Matching on MAKE_NO and DATA_NO as well as STOCK_ID limits the change to this entry,
         ' even if the same stock is in other portfolios.
         SQL = "UPDATE STOCK_POTRFOLIO SET MAKE_NO = " & Str(Up_No) & " WHERE STOCK_ID = ? AND MAKE_NO = " & Str(DataNum) & " AND DATA_NO = " & 投資組合代號.Text
@@ -613,6 +615,7 @@ Partial Public Class 主畫面_股票通
             cmd.ExecuteNonQuery()
             DataNum = DataNum - 1
         Loop
+        daoRs.Close()
         LoadStockList(CVal(投資組合代號.Text), 0)
         Dim iny As Integer
         ' The moved entry's MAKE_NO has changed, so it is selected again by stock code.

@@ -23,7 +23,7 @@ Partial Public Class 主畫面_股票通
             讀取資料庫.Close()
             ' Tab indexes start at 0, so TabPages(7) is the eighth tab, the one that matches
             ' DATA_NO 8.
-            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(7).Name) & "] 中已有 股票代號 " & Trim(股票代號) & _
+            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(7).Text) & "] 中已有 股票代號 " & Trim(股票代號) & _
                    " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", vbInformation)
         Else
             讀取資料庫.Close()
@@ -107,6 +107,8 @@ Partial Public Class 主畫面_股票通
         ' Errors are passed over and the next statement runs, e.g. a missing current cell leaves
         ' the list and the label unchanged.
         On Error Resume Next
+        ' A failed update is told, and the list is then reloaded with the prices stored so far.
+        If e.Error IsNot Nothing Then MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
 
         If 投資組合顯示.Rows.Count > 0 Then
             LoadStockList(CVal(投資組合代號.Text), CVal(投資組合顯示.Rows(投資組合顯示.CurrentCell.RowIndex).Cells("MAKE_NO").Value))

@@ -66,6 +66,7 @@ Partial Public Class 主畫面_股票通
             DataBaseCommand.ExecuteNonQuery()
             MakeNO = MakeNO - 1
         End While
+        DataBaseReader_投資組合股票.Close()
 
         ' Reloading replaces the grid rows, so the moved stock is found again by its trimmed code
         ' and selected.
@@ -106,8 +107,10 @@ Partial Public Class 主畫面_股票通
             ' the selected row after all others.
             NewMakeNO = DataBaseReader("MAKE_NO") + 0.5
         Else
+            DataBaseReader.Close()
             Exit Sub
         End If
+        DataBaseReader.Close()
 
         SQL = "UPDATE STOCK_POTRFOLIO SET MAKE_NO = " & Str(NewMakeNO) & " WHERE STOCK_ID = ? AND MAKE_NO = " & Str(MakeNO) & " AND DATA_NO = " & 投資組合代號.Text
         DataBaseCommand = New Data.OleDb.OleDbCommand(SQL, DataDB)
@@ -149,6 +152,7 @@ Partial Public Class 主畫面_股票通
             DataBaseCommand.ExecuteNonQuery()
             MakeNO = MakeNO + 1
         End While
+        DataBaseReader.Close()
 
         LoadStockList(CInt(CVal(投資組合代號.Text)), 0)
 
@@ -304,6 +308,7 @@ Partial Public Class 主畫面_股票通
                 Else
 
                     If StockCount > 0 Then
+                        DataBaseReader.Close()
 
                         SQL = "SELECT * FROM STOCK_ID_DATA WHERE STOCK_ID = ?"
                         DataBaseCommand = New OleDbCommand(SQL, DataDB)
@@ -469,7 +474,7 @@ Partial Public Class 主畫面_股票通
             ' event.
             SMTP.SendAsync(MM, "TEST")
         Catch ex As Exception
-            MsgBox(ex.InnerException)
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -495,7 +500,7 @@ Partial Public Class 主畫面_股票通
         If DataBaseReader.Read = True Then
             DataBaseReader.Close()
             ' TabPages is zero-based, so index 5 is the sixth tab, portfolio 6.
-            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(5).Name) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", vbInformation)
+            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(5).Text) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", vbInformation)
             Exit Sub
         End If
         DataBaseReader.Close()
@@ -530,7 +535,7 @@ Partial Public Class 主畫面_股票通
         If DataBaseReader.Read = True Then
             DataBaseReader.Close()
             ' Index 6 is the seventh tab, portfolio 7.
-            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(6).Name) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", vbInformation)
+            MsgBox("投資組合名稱 [" & Trim(投資組合框.TabPages(6).Text) & "] 中已有 股票代號 " & Trim(StockID) & " 此筆股票代號資料，您不可以在同一個投資組合中建立相同的股票代號！", vbInformation)
             Exit Sub
         End If
         DataBaseReader.Close()
