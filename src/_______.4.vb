@@ -164,9 +164,12 @@ Partial Public Class 主畫面_股票通
                         ' the caller's value has already run.
                         MAKE_NO = CVal(投資組合顯示.Rows(i).Cells("MAKE_NO").Value)
                         ' The date is also saved to the table, so reloading the list the same day
-                        ' does not send the alert again.
-                        SQL = "UPDATE STOCK_POTRFOLIO SET SENT_MAIL_DATE = " + "'" + GetNowDate() + "'" + " WHERE MAKE_NO = " + Str(MAKE_NO)
+                        ' does not send the alert again. The row is matched by portfolio and code
+                        ' too, as rows elsewhere can share its MAKE_NO.
+                        SQL = "UPDATE STOCK_POTRFOLIO SET SENT_MAIL_DATE = " + "'" + GetNowDate() + "'" + " WHERE MAKE_NO = " + Str(MAKE_NO) + " AND DATA_NO = ? AND STOCK_ID = ?"
                         DataCMD = New System.Data.OleDb.OleDbCommand(SQL, DataDB)
+                        DataCMD.Parameters.AddWithValue("@DATA_NO", 投資組合序)
+                        DataCMD.Parameters.AddWithValue("@STOCK_ID", stock_id)
                         DataCMD.ExecuteNonQuery()
                     End If
                 End If
@@ -180,8 +183,10 @@ Partial Public Class 主畫面_股票通
                         目前股價郵件通知(stock_id, stock_name, "滿足", LIM_UP)
                         投資組合顯示.Rows(i).Cells("郵件通知").Value = GetNowDate()
                         MAKE_NO = CVal(投資組合顯示.Rows(i).Cells("MAKE_NO").Value)
-                        SQL = "UPDATE STOCK_POTRFOLIO SET SENT_MAIL_DATE = " + "'" + GetNowDate() + "'" + " WHERE MAKE_NO = " + Str(MAKE_NO)
+                        SQL = "UPDATE STOCK_POTRFOLIO SET SENT_MAIL_DATE = " + "'" + GetNowDate() + "'" + " WHERE MAKE_NO = " + Str(MAKE_NO) + " AND DATA_NO = ? AND STOCK_ID = ?"
                         DataCMD = New System.Data.OleDb.OleDbCommand(SQL, DataDB)
+                        DataCMD.Parameters.AddWithValue("@DATA_NO", 投資組合序)
+                        DataCMD.Parameters.AddWithValue("@STOCK_ID", stock_id)
                         DataCMD.ExecuteNonQuery()
                     End If
                 End If

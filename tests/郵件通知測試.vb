@@ -110,4 +110,30 @@ Public Class 郵件通知測試
             UI(Sub() 控制項(主畫面, "投資組合框").SelectedIndex = 0)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub 停損與滿足郵件通知_他組同序號的股票也各自寄出()
+        啟動()
+        清空資料()
+        ' Each portfolio was reordered, so both number their stocks from 1.
+        執行("StockData.mdb", "INSERT INTO STOCK_POTRFOLIO (DATA_NO, MAKE_NO, STOCK_ID, STOCK_NOTE, NOW_PRICE, DN_PRICE, UP_PRICE, SENT_MAIL_DATE) VALUES (1, 1, '2330', '台積電', 480, 500, 700, ''), (2, 1, '2317', '鴻海', 120, 90, 120, '')")
+        Dim 輸出 As New Text.StringBuilder
+        Dim 伺服器 As Process = Nothing
+        Dim 原值 = 郵件全域.Select(Function(名稱) 全域(名稱)).ToArray()
+        全域("滿足停損郵件通知") = 1
+        全域("寄件者伺服器") = "127.0.0.1"
+        全域("收件者信箱1") = "me@example.com"
+        Try
+            伺服器 = 啟動郵件伺服器(輸出)
+            UI(Sub() 主畫面.LoadStockList(1, 0))
+            UI(Sub() 控制項(主畫面, "投資組合框").SelectedIndex = 1)
+            Assert.True(等待(Function() 主旨(輸出).Length >= 2, 10), String.Join(" / ", 主旨(輸出)))
+        Finally
+            If 伺服器 IsNot Nothing AndAlso Not 伺服器.HasExited Then 伺服器.Kill() : 伺服器.WaitForExit()
+            For i = 0 To 原值.Length - 1
+                全域(郵件全域(i)) = 原值(i)
+            Next
+            UI(Sub() 控制項(主畫面, "投資組合框").SelectedIndex = 0)
+        End Try
+    End Sub
 End Class
