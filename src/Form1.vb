@@ -78,7 +78,7 @@ Partial Public Class 主畫面_股票通
         LoadStockList(CInt(CVal(投資組合代號.Text)), 0)
         For IDNo1 = 0 To 投資組合顯示.RowCount - 1
             If Trim(投資組合顯示.Rows(IDNo1).Cells("股票代號").Value) = Trim(StockID) Then
-                投資組合顯示.Rows(IDNo1).Cells("股票代號").Selected = True
+                投資組合顯示.CurrentCell = 投資組合顯示.Rows(IDNo1).Cells("股票代號")
                 Exit Sub
             End If
         Next

@@ -621,7 +621,7 @@ Partial Public Class 主畫面_股票通
         ' The moved entry's MAKE_NO has changed, so it is selected again by stock code.
         For iny = 0 To 投資組合顯示.RowCount - 1
             If Trim(投資組合顯示.Rows(iny).Cells("股票代號").Value) = Trim(StockNum) Then
-                投資組合顯示.Rows(iny).Cells("股票代號").Selected = True
+                投資組合顯示.CurrentCell = 投資組合顯示.Rows(iny).Cells("股票代號")
                 Exit For
             End If
         Next

@@ -76,7 +76,7 @@ Partial Public Class 主畫面_股票通
 
         For RowsCount = 0 To (投資組合顯示.RowCount - 1)
             If Trim(投資組合顯示.Rows(RowsCount).Cells("股票代號").Value) = Trim(StockID) Then
-                投資組合顯示.Rows(RowsCount).Cells("股票代號").Selected = True
+                投資組合顯示.CurrentCell = 投資組合顯示.Rows(RowsCount).Cells("股票代號")
                 Exit Sub
             End If
         Next
@@ -160,7 +160,7 @@ Partial Public Class 主畫面_股票通
 
         For RowsCount = 0 To (投資組合顯示.RowCount - 1)
             If Trim(投資組合顯示.Rows(RowsCount).Cells("股票代號").Value) = Trim(StockID) Then
-                投資組合顯示.Rows(RowsCount).Cells("股票代號").Selected = True
+                投資組合顯示.CurrentCell = 投資組合顯示.Rows(RowsCount).Cells("股票代號")
                 Exit Sub
 
             End If

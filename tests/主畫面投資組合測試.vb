@@ -245,6 +245,7 @@ Public Class 主畫面投資組合測試
                    End Sub)
                 Assert.Equal({1.0, 2.0, 3.0, 4.0}, 查詢("StockData.mdb", "SELECT MAKE_NO FROM STOCK_POTRFOLIO ORDER BY MAKE_NO").Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))).ToArray())
                 Assert.Equal(CDbl(步(3)), CDbl(查詢("StockData.mdb", "SELECT MAKE_NO FROM STOCK_POTRFOLIO WHERE STOCK_ID = ?", 步(2)).Rows(0)(0)))
+                Assert.Equal(步(2), UI(Function() 表.Rows(表.CurrentCell.RowIndex).Cells("股票代號").Value))
             Next
         Finally
             UI(Sub() 選單.Close())
