@@ -81,6 +81,9 @@ Public Class 資料庫_資料庫壓縮作業
         Exit Sub
 ErrorHandler:
         MsgBox(Err.Description)
+        ' A file that a failed compaction left under its B name goes back to its own name.
+        If Dir(db2) = "" And Dir(db1) <> "" Then Rename(db1, db2)
+        conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Trim(AppPath) & If(StrRight(AppPath, 1) = "\", "", "\") & "StockData.mdb"
         DataDB = New OleDb.OleDbConnection(conn)
         DataDB.Open()
 
@@ -92,6 +95,8 @@ ErrorHandler:
         conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Trim(AppPath) & If(StrRight(AppPath, 1) = "\", "", "\") & "StockData2.mdb"
         MyDataDB2 = New OleDb.OleDbConnection(conn)
         MyDataDB2.Open()
-
+        開始壓縮.Enabled = True
+        關閉退出.Enabled = True
+        Me.Text = "資料庫壓縮作業"
     End Sub
 End Class

@@ -36,6 +36,7 @@ Public Class 記錄管理_刪除所有股價記錄
         ' Jet can only compact a closed file into a new path, so all four connections are closed
         ' first and each file is compacted from a renamed copy back to its own name.
         Dim Workspace As New DBEngine
+        Dim BACKUP_FILENAME, FILENAME As String
         DataDB.Close()
         DataDB2.Close()
         MyDataDB.Close()
@@ -45,12 +46,12 @@ Public Class 記錄管理_刪除所有股價記錄
         ' StartupPath may or may not end in a backslash; both branches give the same paths, e.g.
         ' "C:\App" becomes "C:\App\StockData.mdb".
         If StrRight(AppPath, 1) = "\" Then
-            Dim BACKUP_FILENAME = AppPath + "BStockData.mdb"
-            Dim FILENAME = AppPath + "StockData.mdb"
+            BACKUP_FILENAME = AppPath + "BStockData.mdb"
+            FILENAME = AppPath + "StockData.mdb"
             Rename(FILENAME, BACKUP_FILENAME)
             Workspace.CompactDatabase(BACKUP_FILENAME, FILENAME)
-            ' The pre-compaction copy is deleted only after compaction succeeds; on an error it
-            ' stays on disk.
+            ' The pre-compaction copy is deleted only after compaction succeeds; on an error
+            ' ComError puts it back under its own name.
             Kill(BACKUP_FILENAME)
             BACKUP_FILENAME = AppPath + "BStockData2.mdb"
             FILENAME = AppPath + "StockData2.mdb"
@@ -58,8 +59,8 @@ Public Class 記錄管理_刪除所有股價記錄
             Workspace.CompactDatabase(BACKUP_FILENAME, FILENAME)
             Kill(BACKUP_FILENAME)
         Else
-            Dim BACKUP_FILENAME = AppPath + "\BStockData.mdb"
-            Dim FILENAME = AppPath + "\StockData.mdb"
+            BACKUP_FILENAME = AppPath + "\BStockData.mdb"
+            FILENAME = AppPath + "\StockData.mdb"
             Rename(FILENAME, BACKUP_FILENAME)
             Workspace.CompactDatabase(BACKUP_FILENAME, FILENAME)
             Kill(BACKUP_FILENAME)
@@ -91,6 +92,13 @@ Public Class 記錄管理_刪除所有股價記錄
         Exit Sub
 ComError:
         MsgBox(Err.Description)
+        ' A file that a failed compaction left under its B name goes back to its own name.
+        If Dir(FILENAME) = "" And Dir(BACKUP_FILENAME) <> "" Then Rename(BACKUP_FILENAME, FILENAME)
+        If StrRight(AppPath, 1) = "\" Then
+            conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Trim(AppPath) & "StockData.mdb"
+        Else
+            conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Trim(AppPath) & "\StockData.mdb"
+        End If
         DataDB = New OleDbConnection(conn)
         DataDB.Open()
         DataDB2 = New OleDbConnection(conn)

@@ -67,4 +67,36 @@ Public Class 資料庫壓縮測試
         UI(Sub() 主畫面.LoadStockPriceData("2330"))
         Assert.Equal({1, 1}, {UI(Function() CType(控制項(主畫面, "歷史股價"), DataGridView).Rows.Count), UI(Function() CType(控制項(主畫面, "資劵進出顯示"), DataGridView).Rows.Count)})
     End Sub
+
+    <Fact>
+    Public Sub 壓縮失敗_留下的B檔使壓縮失敗時兩個視窗都重開原本的資料庫()
+        啟動()
+        清空資料()
+        Dim 歷史股價筆數 = Function() As Integer
+                          執行("StockData.mdb", "INSERT INTO STOCK_RECORD (STOCK_ID,STOCK_DATE) VALUES ('2330','2024/01/02')")
+                          UI(Sub() 主畫面.LoadStockPriceData("2330"))
+                          Return UI(Function() CType(控制項(主畫面, "歷史股價"), DataGridView).Rows.Count)
+                      End Function
+        IO.File.WriteAllText(IO.Path.Combine(程式目錄, "BStockData.mdb"), "")
+        Try
+            開始(Sub() 控制項(主畫面, "資料庫壓縮作業").PerformClick())
+            Dim 壓縮 = 視窗(Of 股票通.資料庫_資料庫壓縮作業)()
+            開始(Sub() 控制項(壓縮, "開始壓縮").PerformClick())
+            Assert.NotEqual("資料庫壓縮作業已完成!", 回答訊息(秒:=60))
+            關閉對話框()
+            Assert.Equal(1, 歷史股價筆數())
+
+            開始(Sub() 控制項(主畫面, "刪除所有股價記錄").PerformClick())
+            Dim 刪除 = 視窗(Of 股票通.記錄管理_刪除所有股價記錄)()
+            開始(Sub() 控制項(刪除, "資料刪除").PerformClick())
+            回答訊息(DialogResult.Yes)
+            Assert.NotEqual("所有的股票代碼及歷始交易記錄已經刪除!", 回答訊息(秒:=60))
+            Assert.Equal("所有的股票代碼及歷始交易記錄已經刪除!", 回答訊息())
+            Assert.True(等待(Function() Not 刪除.Visible, 10))
+            Assert.Equal(1, 歷史股價筆數())
+        Finally
+            關閉對話框()
+            IO.File.Delete(IO.Path.Combine(程式目錄, "BStockData.mdb"))
+        End Try
+    End Sub
 End Class
