@@ -5,8 +5,8 @@ Public Class 記錄管理_歷始股價資料匯入
     End Sub
 
     Private Sub 資料匯入_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 資料匯入.Click
-        ' Any failing line, such as a row with fewer than eight fields or a non-numeric value,
-        ' passes control to the next statement instead of stopping the import.
+        ' Any failing line passes control to the next statement instead of stopping the import; a
+        ' row with fewer than eight fields or a non-numeric value is skipped below.
         On Error Resume Next
         Dim Value(20) As String
         Dim StockID, StockDate, OpenPrice, EndPrice, UpPrice, DnPrice, Quanty, AvgPrice As String
@@ -20,15 +20,22 @@ Public Class 記錄管理_歷始股價資料匯入
         關閉退出.Enabled = False
 
         Dim FN As String = Trim(匯入檔案名稱.Text)
-        Me.Close()
         ' File number 1 stays open until FileClose below.
         FileOpen(1, FN, OpenMode.Input)
+        ' A file that cannot be opened is reported, as EOF(1) below would fail on every pass.
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            資料匯入.Enabled = True
+            關閉退出.Enabled = True
+            Exit Sub
+        End If
         Do While (Not EOF(1))
             CSVString = LineInput(1) ' 讀入一行的資料
             ' All double quotes are removed before splitting.
             CSVString = Replace(CSVString, """", "") ' 地一個數據只會有""單數的情況
             ' Fields are expected in order: date, code, open, high, low, close, volume, average.
             Value = Split(CSVString, ",") ' 將這一筆的資料以逗號分隔儲存於Value
+            If UBound(Value) < 7 OrElse Not (IsNumeric(Value(2)) And IsNumeric(Value(3)) And IsNumeric(Value(4)) And IsNumeric(Value(5)) And IsNumeric(Value(6)) And IsNumeric(Value(7))) Then Continue Do
             StockDate = Value(0) ' 交易日期
             StockID = Value(1) ' 證券代號
             OpenPrice = Value(2) ' 開盤價
@@ -42,7 +49,7 @@ Public Class 記錄管理_歷始股價資料匯入
             ' the marks; their names are only labels.
             SQL = "SELECT * FROM STOCK_RECORD WHERE STOCK_ID = ? AND STOCK_DATE = ?"
             Dim DataCmd As New OleDb.OleDbCommand(SQL, DataDB)
-            DataCmd.Parameters.AddWithValue("@STOCK_ID", StockID)
+            DataCmd.Parameters.AddWithValue("@STOCK_ID", Trim(StockID))
             DataCmd.Parameters.AddWithValue("@STOCK_DATE", Trim(StockDate))
             Dim DataRd As OleDb.OleDbDataReader
             DataRd = DataCmd.ExecuteReader
@@ -85,7 +92,7 @@ Public Class 記錄管理_歷始股價資料匯入
                 Data2Cmd.Parameters.AddWithValue("@STOCK_QUANTY", CDbl(Quanty))
                 Data2Cmd.Parameters.AddWithValue("@AVG_PRICE", CDbl(AvgPrice))
                 Data2Cmd.Parameters.AddWithValue("@STOCK_ID", Trim(StockID))
-                Data2Cmd.Parameters.AddWithValue("@STOCK_DATE", StockDate)
+                Data2Cmd.Parameters.AddWithValue("@STOCK_DATE", Trim(StockDate))
             End If
             DataRd.Close()
             Data2Cmd.CommandText = SQL
@@ -103,8 +110,7 @@ Public Class 記錄管理_歷始股價資料匯入
     Private Sub 檔案倒三角_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 檔案倒三角.Click
         檔案對話盒.Filter = ".CSV文字檔|*.csv"
         檔案對話盒.FileName = "*.csv"
-        檔案對話盒.ShowDialog()
-        匯入檔案名稱.Text = 檔案對話盒.FileName
+        If 檔案對話盒.ShowDialog() = DialogResult.OK Then 匯入檔案名稱.Text = 檔案對話盒.FileName
         資料匯入.Focus()
     End Sub
 End Class

@@ -7,10 +7,8 @@ Public Class 記錄管理_歷始股價資料匯出
         檔案對話盒.FileName = "*.csv"
 
         '執行檔案對話盒, 如果按下『確定』鈕則傳回選擇之資料檔檔名
-        檔案對話盒.ShowDialog()
-
         '將選擇欲匯出的資料檔檔名傳至文字匣中顯示
-        匯出檔案名稱.Text = 檔案對話盒.FileName
+        If 檔案對話盒.ShowDialog() = DialogResult.OK Then 匯出檔案名稱.Text = 檔案對話盒.FileName
 
         '將游標定位於股票代號處
         股票代號.Focus()
@@ -120,53 +118,57 @@ Public Class 記錄管理_歷始股價資料匯出
         End If
         MyData = InCommand.ExecuteReader()
 
-        '將匯出檔案開啟
-        FileOpen(1, OutFullPath, OpenMode.Output)
+        ' The reader and file number 1 are closed and the buttons enabled again even when the file
+        ' cannot be opened or a row fails.
+        Try
+            '將匯出檔案開啟
+            FileOpen(1, OutFullPath, OpenMode.Output)
 
-        '先定義所有資料陣列均為空白資料内容
-        For I = 1 To 20
-            Output(I) = ""
-        Next
-
-        Tnd = 0
-        進度條.Minimum = 0
-        進度條.Maximum = CInt(MyTmn)
-        '開始匯出歷史股價資料到指定的檔案中
-        While MyData.Read = True
-            Tnd = Tnd + 1
-            進度條.Value = CInt(Tnd)
-            Output(1) = Trim(MyData("STOCK_DATE"))
-            Output(2) = Trim(MyData("STOCK_ID"))
-            ' Str puts a leading space before non-negative numbers and always uses a period for
-            ' decimals, hence Trim; Str(12.5) gives " 12.5", stored as "12.5".
-            Output(3) = Trim(Str(MyData("OPEN_PRICE")))
-            Output(4) = Trim(Str(MyData("UP_PRICE")))
-            Output(5) = Trim(Str(MyData("DN_RPICE")))
-            Output(6) = Trim(Str(MyData("END_PRICE")))
-            Output(7) = Trim(Str(MyData("STOCK_QUANTY")))
-            Output(8) = Trim(Str(MyData("AVG_PRICE")))
-            OutPrint = ""
-            ' Fields 1 to 7 get a trailing comma and field 8 is added without one, so each line
-            ' holds eight quoted fields.
-            For I = 1 To 7
-                OutPrint = OutPrint + Chr(34) + Output(I) + Chr(34) + ","
+            '先定義所有資料陣列均為空白資料内容
+            For I = 1 To 20
+                Output(I) = ""
             Next
-            OutPrint = OutPrint + Chr(34) + Output(8) + Chr(34)
 
-            ' Lines end with LF only, not CR LF.
-            Print(1, OutPrint + vbLf)
-        End While
+            Tnd = 0
+            進度條.Minimum = 0
+            進度條.Maximum = CInt(MyTmn)
+            '開始匯出歷史股價資料到指定的檔案中
+            While MyData.Read = True
+                Tnd = Tnd + 1
+                進度條.Value = CInt(Tnd)
+                Output(1) = Trim(MyData("STOCK_DATE"))
+                Output(2) = Trim(MyData("STOCK_ID"))
+                ' Str puts a leading space before non-negative numbers and always uses a period for
+                ' decimals, hence Trim; Str(12.5) gives " 12.5", stored as "12.5".
+                Output(3) = Trim(Str(MyData("OPEN_PRICE")))
+                Output(4) = Trim(Str(MyData("UP_PRICE")))
+                Output(5) = Trim(Str(MyData("DN_RPICE")))
+                Output(6) = Trim(Str(MyData("END_PRICE")))
+                Output(7) = Trim(Str(MyData("STOCK_QUANTY")))
+                Output(8) = Trim(Str(MyData("AVG_PRICE")))
+                OutPrint = ""
+                ' Fields 1 to 7 get a trailing comma and field 8 is added without one, so each line
+                ' holds eight quoted fields.
+                For I = 1 To 7
+                    OutPrint = OutPrint + Chr(34) + Output(I) + Chr(34) + ","
+                Next
+                OutPrint = OutPrint + Chr(34) + Output(8) + Chr(34)
 
-        MyData.Close()
-        ' File number 1 must match the number passed to FileOpen above.
-        FileClose(1)
+                ' Lines end with LF only, not CR LF.
+                Print(1, OutPrint + vbLf)
+            End While
+        Finally
+            MyData.Close()
+            ' File number 1 must match the number passed to FileOpen above.
+            FileClose(1)
 
-        '將檔案倒三角、起始日期、終止日期、資料匯出及關閉退出等按鈕重新打開
-        檔案倒三角.Enabled = True
-        起始日期.Enabled = True
-        終止日期.Enabled = True
-        資料匯出.Enabled = True
-        關閉退出.Enabled = True
+            '將檔案倒三角、起始日期、終止日期、資料匯出及關閉退出等按鈕重新打開
+            檔案倒三角.Enabled = True
+            起始日期.Enabled = True
+            終止日期.Enabled = True
+            資料匯出.Enabled = True
+            關閉退出.Enabled = True
+        End Try
 
         MsgBox("歷史股價資料匯出完成!", MsgBoxStyle.Information)
     End Sub

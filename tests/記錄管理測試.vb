@@ -44,6 +44,81 @@ Public Class 記錄管理測試
     End Sub
 
     ''' <summary>
+    ''' Empties the file name box of an import or export window, opens its file dialog with the
+    ''' drop-down button and cancels it.
+    ''' </summary>
+    Private Sub 取消檔案對話盒(ByVal 表單 As Form, ByVal 檔名欄 As String)
+        UI(Sub() 控制項(表單, 檔名欄).Text = "")
+        開始(Sub() 控制項(表單, "檔案倒三角").PerformClick())
+        Dim 對話盒 As Form = Nothing
+        Assert.True(等待(Function()
+                           對話盒 = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f IsNot 主畫面 AndAlso f IsNot 表單 AndAlso f.Visible)
+                           Return 對話盒 IsNot Nothing
+                       End Function))
+        開始(Sub() 對話盒.CancelButton.PerformClick())
+        Assert.True(等待(Function() Not 對話盒.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub 歷始股價資料匯出匯入_取消選檔不帶入檔名且無法開啟的檔案交還視窗()
+        啟動()
+        清空資料()
+        執行("StockData.mdb", "INSERT INTO STOCK_RECORD (STOCK_ID,STOCK_DATE) VALUES ('2330','2024/01/02')")
+        開始(Sub() 控制項(主畫面, "歷始股價資料匯出").PerformClick())
+        Dim 匯出 = 視窗(Of 股票通.記錄管理_歷始股價資料匯出)()
+        Try
+            取消檔案對話盒(匯出, "匯出檔案名稱")
+            Assert.Equal("", UI(Function() 控制項(匯出, "匯出檔案名稱").Text))
+            UI(Sub()
+                   控制項(匯出, "匯出檔案名稱").Text = IO.Path.Combine(程式目錄, "無此目錄", "匯出.csv")
+                   控制項(匯出, "起始日期").Text = "2024/01/01"
+                   控制項(匯出, "終止日期").Text = "2024/01/31"
+               End Sub)
+            Assert.ThrowsAny(Of Exception)(Sub() UI(Sub() 控制項(匯出, "資料匯出").PerformClick()))
+            Assert.True(UI(Function() 控制項(匯出, "資料匯出").Enabled))
+        Finally
+            關閉對話框()
+        End Try
+        開始(Sub() 控制項(主畫面, "歷始股價資料匯入").PerformClick())
+        Dim 匯入 = 視窗(Of 股票通.記錄管理_歷始股價資料匯入)()
+        Try
+            取消檔案對話盒(匯入, "匯入檔案名稱")
+            Assert.Equal("", UI(Function() 控制項(匯入, "匯入檔案名稱").Text))
+            開始(Sub()
+                   控制項(匯入, "匯入檔案名稱").Text = IO.Path.Combine(程式目錄, "無此檔.csv")
+                   控制項(匯入, "資料匯入").PerformClick()
+               End Sub)
+            回答訊息()
+            Assert.True(等待(Function() 控制項(匯入, "資料匯入").Enabled And 匯入.Visible, 5))
+        Finally
+            關閉對話框()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 歷始股價資料匯入_略過標題列與欄位不足或非數字的列()
+        啟動()
+        清空資料()
+        Dim 檔名 = IO.Path.Combine(程式目錄, "匯入.csv")
+        IO.File.WriteAllText(檔名, """日期"",""代號"",""開盤"",""最高"",""最低"",""收盤"",""成交量"",""均價""" & vbLf &
+                             """2024/01/02"",""2330"",""590"",""595"",""588"",""593.5"",""25000"",""592""" & vbLf &
+                             """2024/01/03"",""2317"",""104"",""105"",""103""" & vbLf &
+                             """2024/01/04"",""2454"",""1000"",""--"",""990"",""995"",""100"",""995""" & vbLf)
+        開始(Sub() 控制項(主畫面, "歷始股價資料匯入").PerformClick())
+        Dim 匯入 = 視窗(Of 股票通.記錄管理_歷始股價資料匯入)()
+        Try
+            開始(Sub()
+                   控制項(匯入, "匯入檔案名稱").Text = 檔名
+                   控制項(匯入, "資料匯入").PerformClick()
+               End Sub)
+            Assert.Equal("資料匯入完成!", 回答訊息())
+        Finally
+            關閉對話框()
+        End Try
+        Assert.Equal({"2330|2024/01/02|590.0|595.0|588.0|593.5|25000.0|592.0"}, 查詢("StockData.mdb", "SELECT STOCK_ID || '|' || STOCK_DATE || '|' || OPEN_PRICE || '|' || UP_PRICE || '|' || DN_RPICE || '|' || END_PRICE || '|' || STOCK_QUANTY || '|' || AVG_PRICE FROM STOCK_RECORD ORDER BY STOCK_ID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
+
+    ''' <summary>
     ''' Runs a batch-delete dialog from its menu over 2024/01/02–2024/01/31, with rows of 2330 on
     ''' both ends of the range and on either side of it, then checks the rows left in the table
     ''' and in the main window's grid.
