@@ -23,6 +23,11 @@ Public Class 記錄管理_股票代碼新增視窗
     End Sub
 
     Private Sub 新增加入_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 新增加入.Click
+        If Trim(股票代號.Text) = "" Then
+            MsgBox("您尚未輸入股票代號資料!", MsgBoxStyle.Information)
+            股票代號.Focus()
+            Exit Sub
+        End If
         SQL = "SELECT * FROM STOCK_ID_DATA WHERE STOCK_ID = ?"
         Dim SQLcmd = New OleDb.OleDbCommand(SQL, DataDB)
         ' The code is trimmed here and in the insert, so " ABC " counts as a duplicate of "ABC".

@@ -47,7 +47,7 @@ Public Class 記錄管理_股票代碼維護作業
         ' Find returns -1 when no code matches, and then nothing is selected. The view index
         ' equals the grid row index because the SELECT already orders by STOCK_ID and no filter is
         ' set yet.
-        If Row > 0 Then                                                 '若所選的代號大於0筆資料
+        If Row >= 0 Then                                                '若有找到所選的代號
             資料顯示.Rows(Row).Cells(0).Selected = True                 '對所有資料顯示的第Row筆第0個內容，設定為選取此選項
             資料顯示.FirstDisplayedScrollingRowIndex = Row              '資料顯示直接顯示所選擇的第Row筆資料
         End If
@@ -63,6 +63,7 @@ Public Class 記錄管理_股票代碼維護作業
         Dim STOCK_ID As String
         Dim buttonsystem As MsgBoxStyle = vbYesNo
         Dim cm As OleDb.OleDbCommand
+        If 資料顯示.CurrentCell Is Nothing Then Exit Sub                                                '沒有選取的資料時不刪除
         ' The code is read from the grid row, which follows the current filter rather than the
         ' full table.
         STOCK_ID = Trim(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("STOCK_ID").Value)
@@ -82,6 +83,7 @@ Public Class 記錄管理_股票代碼維護作業
     Private Sub 修改股票_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 修改股票.Click
         Dim strSTOCK_ID As String
         Dim strSTOCK_NOTE As String
+        If 資料顯示.CurrentCell Is Nothing Then Exit Sub                                                '沒有選取的資料時不修改
         strSTOCK_ID = Trim(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("STOCK_ID").Value)       '抓資料庫之STOCK_ID資料欄，傳送至記錄管理_股票代碼修改視窗.vb之輸出
         strSTOCK_NOTE = Trim(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("STOCK_NOTE").Value)   '抓資料庫之STOCK_NOTE資料欄，傳送至記錄管理_股票代碼修改視窗.vb之輸出
         記錄管理_股票代碼修改視窗.股票代號.Text = Trim(strSTOCK_ID)                                    '設定記錄管理_股票代碼修改視窗.vb的股票代號等於strSTOCK_ID

@@ -70,4 +70,26 @@ Public Class 股票代碼維護測試
             股票管理測試.關閉(維護)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub 股票代碼維護作業_查詢無符合時刪除與修改不做事()
+        啟動()
+        清空資料()
+        執行("StockData.mdb", "INSERT INTO STOCK_ID_DATA (STOCK_ID,STOCK_NOTE,NOW_PRICE) VALUES ('2330','台積電',0)")
+        開始(Sub() 控制項(主畫面, "股票代碼維護作業").PerformClick())
+        Dim 維護 = 視窗(Of 股票通.記錄管理_股票代碼維護作業)()
+        Try
+            UI(Sub()
+                   Dim 查詢框 As TextBox = 控制項(維護, "股票代號查詢")
+                   查詢框.Text = "9999"
+                   GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(查詢框, {New KeyEventArgs(Keys.D9)})
+               End Sub)
+            Assert.Empty(列表(控制項(維護, "資料顯示")))
+            UI(Sub() 控制項(維護, "刪除股票").PerformClick())
+            UI(Sub() 控制項(維護, "修改股票").PerformClick())
+            Assert.Equal({"2330 台積電"}, 代碼表())
+        Finally
+            股票管理測試.關閉(維護)
+        End Try
+    End Sub
 End Class
