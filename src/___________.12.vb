@@ -121,7 +121,7 @@ Public Class 記錄管理_更新股價視窗
                 股票資料(i) = Replace(股票資料(i), " ", "")
                 欄位資料 = Split(股票資料(i), ",")
                 編號 = 欄位資料(0)
-                If Asc(編號) > 0 Then
+                If Asc(編號) > 0 And UBound(欄位資料) >= 8 Then
                     開盤價 = CVal(欄位資料(5))
                     上漲價 = CVal(欄位資料(6))
                     下跌價 = CVal(欄位資料(7))
@@ -234,7 +234,7 @@ Public Class 記錄管理_更新股價視窗
                 股票資料(i) = Replace(股票資料(i), " ", "")
                 欄位資料 = Split(股票資料(i), ",")
                 編號 = 欄位資料(0)
-                If Asc(編號) > 0 Then
+                If Asc(編號) > 0 And UBound(欄位資料) >= 8 Then
                     開盤價 = CVal(欄位資料(4))
                     上漲價 = CVal(欄位資料(5))
                     下跌價 = CVal(欄位資料(6))

@@ -136,7 +136,7 @@ Public Class 記錄管理_更新資劵進出視窗
             全體外資持股比率 = MM(8)
             交易日期 = MM(9)
             NowDate = MM(10)
-            If Asc(證券代號) > 0 Then
+            If UBound(MM) >= 5 AndAlso 證券代號 <> "" AndAlso Asc(證券代號) > 0 Then
                 ' There is one row per STOCK_DATE and STOCK_ID. A new row gets this source's
                 ' columns and zeros everywhere else. An existing row has only this source's
                 ' columns updated, so the fetches do not erase each other's columns.
@@ -229,7 +229,9 @@ Public Class 記錄管理_更新資劵進出視窗
                 End If
             End If
             If 不列入名單 = False Then
-                If Asc(證券代號) > 0 Then
+                ' A row too short for the fields written, or with an empty code, is skipped; under Resume
+                ' Next a condition that failed would run the body with the previous row's values.
+                If UBound(MM) >= 5 AndAlso 證券代號 <> "" AndAlso Asc(證券代號) > 0 Then
                     SQL = "SELECT * FROM STOCK_DATA WHERE STOCK_DATE = ? AND STOCK_ID = ?"
                     TempCmd = New OleDb.OleDbCommand(SQL, MyDataDB)
                     TempCmd.Parameters.AddWithValue("STOCK_DATE", Trim(資料日期))
@@ -317,7 +319,7 @@ Public Class 記錄管理_更新資劵進出視窗
                 End If
             End If
             If 不列入名單 = False Then
-                If Asc(證券代號) > 0 Then
+                If UBound(MM) >= 5 AndAlso 證券代號 <> "" AndAlso Asc(證券代號) > 0 Then
                     SQL = "SELECT * FROM STOCK_DATA WHERE STOCK_DATE = ? AND STOCK_ID = ?"
                     TempCmd = New OleDb.OleDbCommand(SQL, MyDataDB)
                     TempCmd.Parameters.AddWithValue("STOCK_DATE", Trim(資料日期))
@@ -404,7 +406,7 @@ Public Class 記錄管理_更新資劵進出視窗
                 End If
             End If
             If 不列入名單 = False Then
-                If Asc(證券代號) > 0 Then
+                If UBound(MM) >= 4 AndAlso 證券代號 <> "" AndAlso Asc(證券代號) > 0 Then
                     SQL = "SELECT * FROM STOCK_DATA WHERE STOCK_DATE = ? AND STOCK_ID = ?"
                     TempCmd = New OleDb.OleDbCommand(SQL, MyDataDB)
                     TempCmd.Parameters.AddWithValue("STOCK_DATE", Trim(資料日期))
@@ -507,7 +509,7 @@ Public Class 記錄管理_更新資劵進出視窗
             券限額 = MM(13)
             資券互抵 = MM(14)
             註記 = MM(15)
-            If Asc(證券代號) > 0 Then
+            If UBound(MM) >= 12 AndAlso 證券代號 <> "" AndAlso Asc(證券代號) > 0 Then
                 SQL = "SELECT * FROM STOCK_DATA WHERE STOCK_DATE = ? AND STOCK_ID = ?"
                 TempCmd = New OleDb.OleDbCommand(SQL, MyDataDB)
                 TempCmd.Parameters.AddWithValue("STOCK_DATE", Trim(資料日期))
@@ -615,7 +617,7 @@ Public Class 記錄管理_更新資劵進出視窗
                 End If
             End If
             If 不列入名單 = False Then
-                If Asc(證券代號) > 0 Then
+                If UBound(MM) >= 10 AndAlso 證券代號 <> "" AndAlso Asc(證券代號) > 0 Then
                     SQL = "SELECT * FROM STOCK_DATA WHERE STOCK_DATE = ? AND STOCK_ID = ?"
                     TempCmd = New OleDb.OleDbCommand(SQL, MyDataDB)
                     TempCmd.Parameters.AddWithValue("STOCK_DATE", Trim(資料日期))
