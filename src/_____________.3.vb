@@ -246,6 +246,7 @@ Public Class 股票管理_股票買賣修改視窗
             庫存股數.Text = "0"
             庫存股數標題.Visible = False
             買進單號.Text = ""
+            交易稅.Text = "0"
         Else
             交易稅顯示.Visible = True
             交易稅.Visible = True

@@ -300,14 +300,15 @@ Public Class 股票管理_股票買賣新增視窗
 
     ''' <summary>
     ''' Buys and rights issues need neither tax, buy lot nor remaining shares. Clearing the shares
-    ''' keeps a stale value from passing the sale check later.
+    ''' keeps a stale value from passing the sale check later, and clearing the tax keeps a sale's
+    ''' tax off the row.
     ''' </summary>
     Private Sub 交易類別_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles 交易類別.SelectedIndexChanged
         If Trim(交易類別.Text) = "買進" Or Trim(交易類別.Text) = "除權" Then
             交易稅顯示.Visible = False : 交易稅.Visible = False
             買進單號標題.Visible = False : 買進單號.Visible = False : 買進單號倒三角.Visible = False
             庫存股數.Visible = False : 庫存股數.Visible = False : 庫存股數.Text = "0" : 庫存股數標題.Visible = False
-            買進單號.Text = ""
+            買進單號.Text = "" : 交易稅.Text = "0"
         Else
             交易稅顯示.Visible = True : 交易稅.Visible = True
             買進單號標題.Visible = True : 買進單號.Visible = True : 買進單號倒三角.Visible = True

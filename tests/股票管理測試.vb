@@ -199,6 +199,25 @@ Public Class 股票管理測試
     End Sub
 
     <Fact>
+    Public Sub 修改交易_賣出改為買進時不留下賣出的交易稅()
+        啟動()
+        清空資料()
+        交易("A1", "2026/12/01", "買進", "2330", "台積電", 100, 2000, 285, 0, 0)
+        交易("S1", "2026/12/03", "賣出", "2330", "台積電", 100, 500, 71, 150, 0, "A1")
+        Dim 帳 = 開啟帳本()
+        Try
+            UI(Sub() CType(控制項(帳, "資料顯示"), DataGridView).CurrentCell = CType(控制項(帳, "資料顯示"), DataGridView).Rows(1).Cells("交易日期"))
+            開始(Sub() 控制項(帳, "修改交易").PerformClick())
+            Dim 修改 = 視窗(Of 股票通.股票管理_股票買賣修改視窗)()
+            UI(Sub() 控制項(修改, "交易類別").SelectedIndex = 0)
+            Assert.True(按下關閉(修改, "存入離開"))
+            Assert.Equal({"買進", 500.0, 0.0, ""}, 查詢("StockData.mdb", "SELECT STOCK_CLASS, IN_QUANTY, OUT_TAX, OUT_SLIPNO FROM STOCK_DATA WHERE INOUT_SLIPNO = 'S1'").Rows(0).ItemArray)
+        Finally
+            關閉(帳)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 刪除交易_有賣出的買進於第二次確認後連同賣出刪除()
         啟動()
         清空資料()
