@@ -254,7 +254,7 @@ Public Class 股票管理_股票買賣管理
             ' Sell and ex-dividend rows belong to a buy lot through OUT_SLIPNO, which equals the
             ' buy's INOUT_SLIPNO. Every per-lot figure here relies on that link.
             SQL = "SELECT SUM(OUT_QUANTY) AS AOUT_QUANTY,SUM(INOUT_CHARGE) AS AINOUT_CHARGE,SUM(OUT_TAX) AS AOUT_TAX,SUM(INOUT_MOUNT) AS AINOUT_MOUNT FROM STOCK_DATA WHERE (STOCK_CLASS = '賣出' OR STOCK_CLASS = '除息') AND STOCK_ID = ? AND OUT_SLIPNO = ?"
-            DataCmd = New OleDbCommand(SQL, DataDB)
+            DataCmd = New OleDbCommand(SQL, DataDB2)
             DataCmd.Parameters.AddWithValue("@STOCK_ID", Trim(股票代號))
             DataCmd.Parameters.AddWithValue("@OUT_SLIPNO", Trim(DataReader("INOUT_SLIPNO")))
             DataReader22 = DataCmd.ExecuteReader
@@ -710,7 +710,8 @@ Public Class 股票管理_股票買賣管理
         STOCKID = ""
 
         ' The stock ids are copied into the hidden list box and this reader is closed before the
-        ' per-stock queries run. After that, only one reader is open on DataDB during the loop.
+        ' per-stock queries run. After that, only the lot reader is open on DataDB during the loop;
+        ' the queries under it run on DataDB2.
         SQL = "SELECT DISTINCT STOCK_ID FROM STOCK_DATA WHERE (STOCK_CLASS = '買進' OR STOCK_CLASS = '除權') ORDER BY STOCK_ID"
         DataCmd = New OleDbCommand(SQL, DataDB)
         DataReader11 = DataCmd.ExecuteReader
@@ -735,7 +736,7 @@ Public Class 股票管理_股票買賣管理
 
 
                 SQL = "SELECT SUM(OUT_QUANTY) AS AOUT_QUANTY,SUM(INOUT_CHARGE) AS AINOUT_CHARGE,SUM(OUT_TAX) AS AOUT_TAX,SUM(INOUT_MOUNT) AS AINOUT_MOUNT FROM STOCK_DATA WHERE (STOCK_CLASS = '賣出' OR STOCK_CLASS = '除息') AND STOCK_ID = ? AND OUT_SLIPNO = ?"
-                DataCmd = New OleDbCommand(SQL, DataDB)
+                DataCmd = New OleDbCommand(SQL, DataDB2)
                 DataCmd.Parameters.AddWithValue("@STOCK_ID", Trim(STOCKID))
                 DataCmd.Parameters.AddWithValue("@OUT_SLIPNO", Trim(DataReader("INOUT_SLIPNO")))
                 DataReader22 = DataCmd.ExecuteReader

@@ -333,8 +333,8 @@ Public Class 統計報表_股票交易明細表
 
         conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Trim(AppPath) & "StockData.mdb"
 
-        ' A second connection to the same database; the sales detail query runs on it while the
-        ' outer lot reader stays open on DataDB.
+        ' A second connection to the same database; the sales sum and detail queries run on it
+        ' while the outer lot reader stays open on DataDB.
         DataDB2 = New OleDbConnection(conn)
         DataDB2.Open()
 
@@ -360,7 +360,7 @@ Public Class 統計報表_股票交易明細表
             投資成本 = Reader("INOUT_MOUNT") + charge + OutTax
             '----------------------------------------------------------
             SQL = "SELECT SUM(OUT_QUANTY) AS AOUT_QUANTY,SUM(INOUT_CHARGE) AS AINOUT_CHARGE,SUM(OUT_TAX) AS AOUT_TAX,SUM(INOUT_MOUNT) AS AINOUT_MOUNT FROM STOCK_DATA WHERE (STOCK_CLASS = '賣出' OR STOCK_CLASS = '除息') AND STOCK_ID = ? AND OUT_SLIPNO = ?"
-            Command = New OleDbCommand(SQL, DataDB)
+            Command = New OleDbCommand(SQL, DataDB2)
             Command.Parameters.AddWithValue("@StockId", Trim(股票代號))
             Command.Parameters.AddWithValue("@SlipNo", Trim(Reader("INOUT_SLIPNO")))
             Reader2 = Command.ExecuteReader()
