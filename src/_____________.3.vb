@@ -355,63 +355,67 @@ Public Class 股票管理_股票買賣修改視窗
     End Sub
 
     Public Sub 計算庫存數量()
-        ' A new connection is opened on every call and closed at the end. Any exception before the
-        ' close leaves it open.
+        ' A new connection is opened on every call and closed at the end, also when an exception
+        ' stops the call.
         conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Trim(AppPath) & "StockData.mdb"
         DataDB2 = New OleDb.OleDbConnection(conn)
         DataDB2.Open()
+        Try
 
-        Dim OUTQUANTY As Double
-        Dim INQUANTY As Double
+            Dim OUTQUANTY As Double
+            Dim INQUANTY As Double
 
-        If Trim(買進單號.Text) = "" Then
-            庫存股數.Text = "0"
-        End If
-
-        ' Only a sell recomputes holdings. For other classes the label keeps its value unless the
-        ' lot number is empty.
-        If Trim(交易類別.Text) = "賣出" Then
-            SQL = "SELECT * FROM STOCK_DATA WHERE (STOCK_CLASS = '買進' OR STOCK_CLASS = '除權') AND STOCK_ID = ? AND INOUT_SLIPNO = ? ORDER BY INOUT_DATE"
-            ' dr1 is still open on DataDB when the sum query runs, so that query goes through
-            ' DataDB2.
-            Dim cmd1 As New OleDb.OleDbCommand(SQL, DataDB)
-            cmd1.Parameters.AddWithValue("@STOCK_ID", Trim(股票代號.Text))
-            cmd1.Parameters.AddWithValue("@INOUT_SLIPNO", Trim(買進單號.Text))
-            Dim dr1 As OleDb.OleDbDataReader = cmd1.ExecuteReader
-
-            If dr1.Read = True Then
-                INQUANTY = dr1("IN_QUANTY")
+            If Trim(買進單號.Text) = "" Then
+                庫存股數.Text = "0"
             End If
 
-            ' This sums sold quantities of the chosen lot. It leaves out the
-            ' row being edited so that row's old quantity does not count against itself.
-            SQL = "SELECT SUM(OUT_QUANTY) AS AOUT_QUANTY FROM STOCK_DATA WHERE (STOCK_CLASS = '賣出' OR STOCK_CLASS = '除息') AND STOCK_ID = ? AND INOUT_SLIPNO <> ? AND OUT_SLIPNO = ?"
-            Dim cmd2 As New OleDb.OleDbCommand(SQL, DataDB2)
-            cmd2.Parameters.AddWithValue("@STOCK_ID", Trim(股票代號.Text))
-            cmd2.Parameters.AddWithValue("@INOUT_SLIPNO", Trim(交易單號記錄.Text))
-            cmd2.Parameters.AddWithValue("@OUT_SLIPNO", Trim(買進單號.Text))
-            Dim dr2 As OleDb.OleDbDataReader = cmd2.ExecuteReader
+            ' Only a sell recomputes holdings. For other classes the label keeps its value unless the
+            ' lot number is empty.
+            If Trim(交易類別.Text) = "賣出" Then
+                SQL = "SELECT * FROM STOCK_DATA WHERE (STOCK_CLASS = '買進' OR STOCK_CLASS = '除權') AND STOCK_ID = ? AND INOUT_SLIPNO = ? ORDER BY INOUT_DATE"
+                ' dr1 is still open on DataDB when the sum query runs, so that query goes through
+                ' DataDB2.
+                Dim cmd1 As New OleDb.OleDbCommand(SQL, DataDB)
+                cmd1.Parameters.AddWithValue("@STOCK_ID", Trim(股票代號.Text))
+                cmd1.Parameters.AddWithValue("@INOUT_SLIPNO", Trim(買進單號.Text))
+                Dim dr1 As OleDb.OleDbDataReader = cmd1.ExecuteReader
 
-
-            If dr2.Read = True Then
-                If Not IsDBNull(dr2("AOUT_QUANTY")) Then
-                    OUTQUANTY = dr2("AOUT_QUANTY")
-                Else
-                    OUTQUANTY = 0
+                If dr1.Read = True Then
+                    INQUANTY = dr1("IN_QUANTY")
                 End If
 
-                ' Holdings never show below zero. For example, 1,000 in and 400 out shows 600,
-                ' while 400 in and 1,000 out shows 0.
-                If INQUANTY > OUTQUANTY Then
-                    庫存股數.Text = Format(INQUANTY - OUTQUANTY, "#,##0")
-                Else
-                    庫存股數.Text = "0"
+                ' This sums sold quantities of the chosen lot. It leaves out the
+                ' row being edited so that row's old quantity does not count against itself.
+                SQL = "SELECT SUM(OUT_QUANTY) AS AOUT_QUANTY FROM STOCK_DATA WHERE (STOCK_CLASS = '賣出' OR STOCK_CLASS = '除息') AND STOCK_ID = ? AND INOUT_SLIPNO <> ? AND OUT_SLIPNO = ?"
+                Dim cmd2 As New OleDb.OleDbCommand(SQL, DataDB2)
+                cmd2.Parameters.AddWithValue("@STOCK_ID", Trim(股票代號.Text))
+                cmd2.Parameters.AddWithValue("@INOUT_SLIPNO", Trim(交易單號記錄.Text))
+                cmd2.Parameters.AddWithValue("@OUT_SLIPNO", Trim(買進單號.Text))
+                Dim dr2 As OleDb.OleDbDataReader = cmd2.ExecuteReader
+
+
+                If dr2.Read = True Then
+                    If Not IsDBNull(dr2("AOUT_QUANTY")) Then
+                        OUTQUANTY = dr2("AOUT_QUANTY")
+                    Else
+                        OUTQUANTY = 0
+                    End If
+
+                    ' Holdings never show below zero. For example, 1,000 in and 400 out shows 600,
+                    ' while 400 in and 1,000 out shows 0.
+                    If INQUANTY > OUTQUANTY Then
+                        庫存股數.Text = Format(INQUANTY - OUTQUANTY, "#,##0")
+                    Else
+                        庫存股數.Text = "0"
+                    End If
                 End If
+                dr2.Close()
+                dr1.Close()
             End If
-            dr2.Close()
-        End If
 
-        DataDB2.Close()
+        Finally
+            DataDB2.Close()
+        End Try
 
 
     End Sub
