@@ -224,9 +224,9 @@ Public Class 股票管理_股票買賣修改視窗
             交易稅.Text = Format(CVal(交易金額.Text) * 股票賣出交易稅比率, "#,##0")
         End If
 
-        ' The 20 floor runs for every class, including 除權 and 除息. For example, a computed fee of
-        ' 14 becomes 20.
-        If CVal(手續費.Text) < 20 Then
+        ' The 20 floor runs for a buy or a sell only; 除權 and 除息 compute no fee. For example, a
+        ' computed fee of 14 becomes 20.
+        If (Trim(交易類別.Text) = "買進" Or Trim(交易類別.Text) = "賣出") And CVal(手續費.Text) < 20 Then
             手續費.Text = "20"
         End If
 

@@ -293,9 +293,8 @@ Public Class 股票管理_股票買賣新增視窗
             手續費.Text = Format(CVal(交易金額.Text) * 股票賣出手續費比率, "#,##0")
             交易稅.Text = Format(CVal(交易金額.Text) * 股票賣出交易稅比率, "#,##0")
         End If
-        ' A fee below 20 is raised to 20. This runs for every type, including rights and
-        ' dividends, whose fee is otherwise not recomputed.
-        If CVal(手續費.Text) < 20 Then 手續費.Text = "20"
+        ' A fee below 20 is raised to 20 for a buy or a sale; rights and dividends compute no fee.
+        If (Trim(交易類別.Text) = "買進" Or Trim(交易類別.Text) = "賣出") And CVal(手續費.Text) < 20 Then 手續費.Text = "20"
     End Sub
 
     ''' <summary>

@@ -143,7 +143,7 @@ Public Class 股票管理測試
             UI(Sub() 控制項(新增, "交易金額").Text = "3000")
             Assert.True(按下關閉(新增, "存入離開"))
             Dim 資料 = 查詢("StockData.mdb", "SELECT STOCK_CLASS, IN_QUANTY, OUT_QUANTY, INOUT_MOUNT, INOUT_CHARGE, OUT_SLIPNO FROM STOCK_DATA WHERE INOUT_SLIPNO <> 'A1' ORDER BY STOCK_CLASS DESC")
-            Assert.Equal({"除權", 100.0, 0.0, 0.0, 20.0, ""}, 資料.Rows(0).ItemArray)
+            Assert.Equal({"除權", 100.0, 0.0, 0.0, 0.0, ""}, 資料.Rows(0).ItemArray)
             Assert.Equal({"除息", 0.0, 0.0, 3000.0, 0.0, "A1"}, 資料.Rows(1).ItemArray)
         Finally
             關閉(帳)
