@@ -634,9 +634,9 @@ Public Class 股票管理_股票買賣管理
                 Call LoadStockDetail(Trim(股票代號), 交易單號)
             End If
 
-            ' When the detail grid is empty, the stock is taken off the left list and the next
-            ' selected stock is shown.
-            If 資料顯示.Rows.Count = 0 Then
+            ' When the detail grid holds only its totals row, the stock is taken off the left list
+            ' and the next selected stock is shown.
+            If 資料顯示.Rows.Count = 1 Then
                 股票資料顯示.Rows.RemoveAt(股票資料顯示.CurrentCell.RowIndex)
                 If 股票資料顯示.Rows.Count > 0 Then
                     股票代號 = Trim(股票資料顯示.Rows(股票資料顯示.CurrentCell.RowIndex).Cells("股票代號").Value)
