@@ -124,7 +124,8 @@ Partial Public Class 投資組合_條件選股視窗
             Good = 10000
             Dim j As Integer
             ' Slot 0 is the latest close, and slots 1 to i hold the earlier days. Closes of 0 are
-            ' skipped. Because the low starts at 10000, only prior closes below 10000 can set it.
+            ' skipped. Because the low starts at 10000, only prior closes below 10000 can set it,
+            ' and a stock with no such close is not a new low.
             For j = 1 To i
                 If C(j) > 0 Then
                     If C(j) < Good Then
@@ -135,11 +136,11 @@ Partial Public Class 投資組合_條件選股視窗
             ' The latest close must be strictly lower, so equalling the previous low does not
             ' match. Example: 天數 = 3 with closes 8, 9, 10, 11 newest first gives a low of 9, so 8
             ' matches.
-            If C(0) < Good Then
+            If C(0) < Good And Good < 10000 Then
                 Call 處理查尋次數(Trim(SQLReader("STOCK_ID")), Trim(SQLReader("STOCK_NOTE")))
             End If
             Dim k As Integer
-            For k = 0 To 20
+            For k = 0 To 天數
                 C(k) = 0
             Next k
         Loop
@@ -195,12 +196,13 @@ Partial Public Class 投資組合_條件選股視窗
                 End If
             Next
             ' The latest close must be strictly higher than every prior close in the window.
-            ' Equalling the previous high does not match.
-            If C(0) > Good Then
+            ' Equalling the previous high does not match, and a stock with no prior close is not
+            ' a new high.
+            If C(0) > Good And Good > 0 Then
                 Call 處理查尋次數(Trim(SQLReader("STOCK_ID")), Trim(SQLReader("STOCK_NOTE")))
             End If
             Dim k As Integer
-            For k = 0 To 20
+            For k = 0 To 天數
                 C(k) = 0
             Next k
         Loop
@@ -314,7 +316,7 @@ Partial Public Class 投資組合_條件選股視窗
             ' j counts how many days in a row, from the latest, closed above the day before. Only
             ' pairs up to slots 10 and 11 are compared, so j ends between 0 and 11.
             For ii = 0 To 10
-                If C(ii) > C(ii + 1) Then
+                If C(ii) > C(ii + 1) And ii + 1 < i Then
                     j = j + 1
                 Else
                     Exit For

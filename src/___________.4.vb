@@ -42,7 +42,7 @@ Partial Public Class 投資組合_條件選股視窗
                 End If
                 最後股價 = DataRS2("END_PRICE")
             Else
-                最後股價 = 99999
+                最後股價 = 999999
             End If
             Me.Text = "正在查尋股票代號 " & Trim(DataRS("STOCK_ID")) & " 的 " & Format(計算天數, "#,##0") & " 天內的最高價與最低價"
             Do While DataRS2.Read And 計數 < 計算天數
@@ -58,7 +58,8 @@ Partial Public Class 投資組合_條件選股視窗
             中間價 = (最高價 + 最低價) / 2
             ' Keeps a stock whose latest close is at or below the midpoint of the window's high
             ' and low. Example: high 60, low 40, midpoint 50, so a close of 48 is counted. The 中間價
-            ' <> 0 test drops a stock whose scanned closes are all zero.
+            ' <> 0 test drops a stock whose scanned closes are all zero. A stock with no close keeps
+            ' 最後股價 at 999999, above its midpoint of 499999.5, so it is not counted.
             If 最後股價 <= 中間價 And 中間價 <> 0 Then
                 處理查尋次數(Trim(DataRS("STOCK_ID")), Trim(DataRS("STOCK_NOTE")))
             End If
@@ -172,8 +173,8 @@ Partial Public Class 投資組合_條件選股視窗
             Dim 足差 As Double
             足差 = 今日收盤價 - 昨日收盤價
             ' Percentage change from the previous close. Example: 105 after 100 gives 5, so it is
-            ' counted when 最後上漲 is below 5.
-            If (足差 / 昨日收盤價 * 100) > 最後上漲 Then
+            ' counted when 最後上漲 is below 5. A stock without a previous close is not counted.
+            If 昨日收盤價 <> 0 And (足差 / 昨日收盤價 * 100) > 最後上漲 Then
                 處理查尋次數(Trim(DataRS("STOCK_ID")), Trim(DataRS("STOCK_NOTE")))
             End If
             DataRS2.Close()
@@ -294,6 +295,7 @@ Partial Public Class 投資組合_條件選股視窗
                     STOCK_NOTE = DataRS("STOCK_NOTE")
                     處理查尋次數(Trim(DataRS2("STOCK_ID")), Trim(STOCK_NOTE))
                 End If
+                DataRS.Close()
             End If
         Loop
         DataRS2.Close()
@@ -358,6 +360,7 @@ Partial Public Class 投資組合_條件選股視窗
                     STOCK_NOTE = DataRS("STOCK_NOTE")
                     處理查尋次數(Trim(DataRS2("STOCK_ID")), Trim(STOCK_NOTE))
                 End If
+                DataRS.Close()
             End If
         Loop
         DataRS2.Close()
@@ -435,6 +438,7 @@ Partial Public Class 投資組合_條件選股視窗
                     STOCK_NOTE = DataRS("STOCK_NOTE")
                     處理查尋次數(Trim(DataRS2("STOCK_ID")), Trim(STOCK_NOTE))
                 End If
+                DataRS.Close()
             End If
         Loop
         DataRS2.Close()
