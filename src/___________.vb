@@ -20,9 +20,9 @@ Public Class 投資組合_批次加入股票
         Dim 讀取資料庫 As OleDb.OleDbDataReader
         Dim 檢查輸入 As MsgBoxStyle = vbYesNo
 
-        股票資料 = Split(Me.股票資料.Text, vbLf)
-        ' Text with no line feed, whether empty or a single line, is reported as having no input.
-        If UBound(股票資料) = 0 Then
+        股票資料 = Split(Replace(Me.股票資料.Text, vbCr, ""), vbLf)
+        ' Empty text, or the grey sample that the first focus clears, is reported as having no input.
+        If Trim(Me.股票資料.Text) = "" Or Me.股票資料.ForeColor <> Color.Black Then
             MsgBox("您尚未輸入股票資料!", vbInformation)
         Else
             檢查輸入 = MsgBox("您是否確定要將這些股票資料加入到 [" & Trim(投資組合.Text) & "] 這個投資組合中?", vbYesNo)
@@ -30,7 +30,7 @@ Public Class 投資組合_批次加入股票
                 Exit Sub
             End If
             '所有股票資料第i筆
-            For 第i行 = 0 To UBound(股票資料) - 1
+            For 第i行 = 0 To UBound(股票資料)
                 股票代號 = ""
                 '每行股票資料的第j字
                 For 第j字 = 1 To Len(股票資料(第i行))

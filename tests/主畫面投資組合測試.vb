@@ -151,7 +151,7 @@ Public Class 主畫面投資組合測試
             Assert.Equal("投資組合6  ", UI(Function() 控制項(批次, "投資組合").Text))
             開始(Sub()
                    控制項(批次, "股票資料").Focus()
-                   控制項(批次, "股票資料").Text = "2330台積電" & vbCrLf & "9999無此股" & vbCrLf & "2498宏達電" & vbCrLf
+                   控制項(批次, "股票資料").Text = "2330台積電" & vbCrLf & "9999無此股" & vbCrLf & "2498宏達電"
                    控制項(批次, "投資組合").SelectedIndex = 7
                    控制項(批次, "存入離開").PerformClick()
                End Sub)
