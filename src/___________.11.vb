@@ -10,6 +10,7 @@ Public Class 視窗管理_股票代碼視窗
                 Call ReturnData()
                 Return True
         End Select
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
     Private Sub 視窗管理_股票代碼視窗_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated

@@ -54,6 +54,7 @@ Public Class 投資組合_股票修改視窗
         Else
             股票名稱.Text = ""
         End If
+        SQLrd.Close()
     End Sub
 
     Private Sub 股票代號_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles 股票代號.TextChanged

@@ -76,6 +76,7 @@ Public Class 投資組合_股票新增視窗
                 DR.Close()
             Else
                 If IS_INT > 0 Then
+                    DR.Close()
                     ' Several partial matches can include the exact code, and the exact one wins
                     ' without opening the lookup window.
                     SQL = "SELECT * FROM STOCK_ID_DATA WHERE STOCK_ID = ?"
