@@ -123,10 +123,10 @@ Partial Public Class 投資組合_條件選股視窗
 
             Good = 10000
             Dim j As Integer
-            ' Slot 0 is the latest close, and slots 1 to i hold the earlier days. Closes of 0 are
-            ' skipped. Because the low starts at 10000, only prior closes below 10000 can set it,
-            ' and a stock with no such close is not a new low.
-            For j = 1 To i
+            ' Slot 0 is the latest close, and slots 1 to i - 1 hold the earlier days this stock
+            ' filled. Closes of 0 are skipped. Because the low starts at 10000, only prior closes
+            ' below 10000 can set it, and a stock with no such close is not a new low.
+            For j = 1 To i - 1
                 If C(j) > 0 Then
                     If C(j) < Good Then
                         Good = C(j)
@@ -140,7 +140,7 @@ Partial Public Class 投資組合_條件選股視窗
                 Call 處理查尋次數(Trim(SQLReader("STOCK_ID")), Trim(SQLReader("STOCK_NOTE")))
             End If
             Dim k As Integer
-            For k = 0 To 天數
+            For k = 0 To 20
                 C(k) = 0
             Next k
         Loop
@@ -190,7 +190,7 @@ Partial Public Class 投資組合_條件選股視窗
             SQLReader2.Close()
             Good = 0
             Dim j As Integer
-            For j = 1 To i
+            For j = 1 To i - 1
                 If C(j) > Good Then
                     Good = C(j)
                 End If
@@ -202,7 +202,7 @@ Partial Public Class 投資組合_條件選股視窗
                 Call 處理查尋次數(Trim(SQLReader("STOCK_ID")), Trim(SQLReader("STOCK_NOTE")))
             End If
             Dim k As Integer
-            For k = 0 To 天數
+            For k = 0 To 20
                 C(k) = 0
             Next k
         Loop

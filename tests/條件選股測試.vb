@@ -53,11 +53,11 @@ Public Class 條件選股測試
         啟動()
         清空資料()
         ' Code, latest close, each earlier close, rows: 2330 and 5347 follow a longer history; 8069 has none.
-        For Each 股 In {"1101,10,10,30", "2330,50,60,22", "2498,1000,1000,30", "5347,100,90,22", "6488,20,0,1", "8069,0,0,0"}
+        For Each 股 In {"1101,10,10,30", "2330,50,60,22", "2498,1000,1000,30", "5347,100,90,22", "6488,20,0,1", "8069,0,0,0", "9958,10,10,1001"}
             Dim 欄 = 股.Split(","c)
             執行("StockData.mdb", "INSERT INTO STOCK_ID_DATA (STOCK_ID, STOCK_NOTE) VALUES (?, ?)", 欄(0), "股" & 欄(0))
             For 序 = 0 To CInt(欄(3)) - 1
-                執行("StockData.mdb", "INSERT INTO STOCK_RECORD (STOCK_ID, STOCK_DATE, END_PRICE) VALUES (?, ?, ?)", 欄(0), "2026/11/" & Format(30 - 序, "00"), CDbl(欄(If(序 = 0, 1, 2))))
+                執行("StockData.mdb", "INSERT INTO STOCK_RECORD (STOCK_ID, STOCK_DATE, END_PRICE) VALUES (?, ?, ?)", 欄(0), Format(#11/30/2026#.AddDays(-序), "yyyy/MM/dd"), CDbl(欄(If(序 = 0, 1, 2))))
             Next
         Next
         開始(Sub() 控制項(主畫面, "條件選股").PerformClick())
@@ -71,9 +71,9 @@ Public Class 條件選股測試
                                                                         Return String.Join(",", CType(控制項(選股, "資料顯示"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("股票代號").Value))
                                                                     End Function)
         Try
-            Assert.Equal("2330", 選出("創新低", "創新低日", "25"))
-            Assert.Equal("5347", 選出("創新高", "創新高日", "25"))
-            Assert.Equal("1101,2330,2498,6488", 選出("讀取高低均價", "", ""))
+            Assert.Equal("2330", 選出("創新低", "創新低日", "1000"))
+            Assert.Equal("5347", 選出("創新高", "創新高日", "1000"))
+            Assert.Equal("1101,2330,2498,6488,9958", 選出("讀取高低均價", "", ""))
             Assert.Equal("5347", 選出("最後上漲", "最後上漲比率", "5"))
         Finally
             開始(Sub() 控制項(選股, "關閉退出").PerformClick())
