@@ -85,7 +85,7 @@ Public Class 郵件通知測試
     Public Sub 停損與滿足郵件通知_載入投資組合時寄出一次並記錄日期()
         啟動()
         清空資料()
-        執行("StockData.mdb", "INSERT INTO STOCK_POTRFOLIO (DATA_NO, MAKE_NO, STOCK_ID, STOCK_NOTE, NOW_PRICE, DN_PRICE, UP_PRICE) VALUES (2, 1, '2330', '台積電', 480, 500, 700), (2, 2, '2317', '鴻海', 120, 90, 120), (2, 3, '2454', '聯發科', 800, 700, 900)")
+        執行("StockData.mdb", "INSERT INTO STOCK_POTRFOLIO (DATA_NO, MAKE_NO, STOCK_ID, STOCK_NOTE, NOW_PRICE, DN_PRICE, UP_PRICE) VALUES (2, 1, '2330', '台積電', 480, 500, 700), (2, 2, '2317', '鴻海', 120, 90, 120), (2, 3, '2454', '聯發科', 800, 700, 900), (1, 1, '1101', '台泥', 30, 35, 50)")
         Dim 輸出 As New Text.StringBuilder
         Dim 伺服器 As Process = Nothing
         Dim 原值 = 郵件全域.Select(Function(名稱) 全域(名稱)).ToArray()
@@ -97,37 +97,12 @@ Public Class 郵件通知測試
             For Each 頁 In {1, 0, 1}
                 UI(Sub() 控制項(主畫面, "投資組合框").SelectedIndex = 頁)
             Next
-            Assert.True(等待(Function() 主旨(輸出).Length >= 2))
+            ' 投資組合1's 1101 shares MAKE_NO 1 with 2330, and still gets its own mail.
+            Assert.True(等待(Function() 主旨(輸出).Length >= 3))
             Thread.Sleep(2000)
-            Assert.Equal({"股票代號 2317 (鴻海) 目前股價已達 滿足 點通知", "股票代號 2330 (台積電) 目前股價已達 停損 點通知"}, 主旨(輸出).OrderBy(Function(s) s).ToArray())
+            Assert.Equal({"股票代號 1101 (台泥) 目前股價已達 停損 點通知", "股票代號 2317 (鴻海) 目前股價已達 滿足 點通知", "股票代號 2330 (台積電) 目前股價已達 停損 點通知"}, 主旨(輸出).OrderBy(Function(s) s).ToArray())
             Dim 今天 = Now.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)
-            Assert.Equal({今天, 今天, ""}, 查詢("StockData.mdb", "SELECT IFNULL(SENT_MAIL_DATE, '') FROM STOCK_POTRFOLIO ORDER BY MAKE_NO").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
-        Finally
-            If 伺服器 IsNot Nothing AndAlso Not 伺服器.HasExited Then 伺服器.Kill() : 伺服器.WaitForExit()
-            For i = 0 To 原值.Length - 1
-                全域(郵件全域(i)) = 原值(i)
-            Next
-            UI(Sub() 控制項(主畫面, "投資組合框").SelectedIndex = 0)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub 停損與滿足郵件通知_他組同序號的股票也各自寄出()
-        啟動()
-        清空資料()
-        ' Each portfolio was reordered, so both number their stocks from 1.
-        執行("StockData.mdb", "INSERT INTO STOCK_POTRFOLIO (DATA_NO, MAKE_NO, STOCK_ID, STOCK_NOTE, NOW_PRICE, DN_PRICE, UP_PRICE, SENT_MAIL_DATE) VALUES (1, 1, '2330', '台積電', 480, 500, 700, ''), (2, 1, '2317', '鴻海', 120, 90, 120, '')")
-        Dim 輸出 As New Text.StringBuilder
-        Dim 伺服器 As Process = Nothing
-        Dim 原值 = 郵件全域.Select(Function(名稱) 全域(名稱)).ToArray()
-        全域("滿足停損郵件通知") = 1
-        全域("寄件者伺服器") = "127.0.0.1"
-        全域("收件者信箱1") = "me@example.com"
-        Try
-            伺服器 = 啟動郵件伺服器(輸出)
-            UI(Sub() 主畫面.LoadStockList(1, 0))
-            UI(Sub() 控制項(主畫面, "投資組合框").SelectedIndex = 1)
-            Assert.True(等待(Function() 主旨(輸出).Length >= 2, 10), String.Join(" / ", 主旨(輸出)))
+            Assert.Equal({今天, 今天, 今天, ""}, 查詢("StockData.mdb", "SELECT IFNULL(SENT_MAIL_DATE, '') FROM STOCK_POTRFOLIO ORDER BY DATA_NO, MAKE_NO").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
         Finally
             If 伺服器 IsNot Nothing AndAlso Not 伺服器.HasExited Then 伺服器.Kill() : 伺服器.WaitForExit()
             For i = 0 To 原值.Length - 1
