@@ -77,8 +77,8 @@ Public Class 主畫面功能測試
     Public Sub 查詢個股代號_唯一符合直接顯示而多筆符合由代碼視窗選回()
         啟動()
         清空資料()
-        執行("StockData.mdb", "INSERT INTO STOCK_ID_DATA (STOCK_ID, STOCK_NOTE) VALUES ('2330','台積電'), ('2303','聯電'), ('2317','鴻海')")
-        執行("StockData.mdb", "INSERT INTO STOCK_RECORD (STOCK_ID, STOCK_DATE, END_PRICE) VALUES ('2330','2024/01/04',51), ('2317','2024/01/05',100)")
+        執行("StockData.mdb", "INSERT INTO STOCK_ID_DATA (STOCK_ID, STOCK_NOTE) VALUES ('2330','台積電'), ('2303','聯電'), ('2317','鴻海'), ('2881','富邦金'), ('2881A','富邦特')")
+        執行("StockData.mdb", "INSERT INTO STOCK_RECORD (STOCK_ID, STOCK_DATE, END_PRICE) VALUES ('2330','2024/01/04',51), ('2317','2024/01/05',100), ('2881','2024/01/03',65)")
         Dim 查詢個股代號 As TextBox = 控制項(主畫面, "查詢個股代號"), 查詢股票名稱 As Control = 控制項(主畫面, "查詢股票名稱")
         Dim 歷史股價 As DataGridView = 控制項(主畫面, "歷史股價")
         Try
@@ -88,6 +88,13 @@ Public Class 主畫面功能測試
                    按鍵(查詢個股代號, WM_CHAR, 13)
                End Sub)
             Assert.Equal({"台積電", "2024/01/04 四"}, UI(Function() {查詢股票名稱.Text, 歷史股價.Rows(0).Cells("日期").Value}))
+
+            ' An exact code that 2881A also contains is taken without the picker, and its history shown.
+            UI(Sub()
+                   查詢個股代號.Text = "2881"
+                   按鍵(查詢個股代號, WM_CHAR, 13)
+               End Sub)
+            Assert.Equal({"富邦金", "1", "2024/01/03 三"}, UI(Function() {查詢股票名稱.Text, CStr(歷史股價.Rows.Count), 歷史股價.Rows(0).Cells("日期").Value}))
 
             開始(Sub()
                    查詢個股代號.Text = "23"
@@ -107,30 +114,6 @@ Public Class 主畫面功能測試
                    For Each 開著的 In Application.OpenForms.OfType(Of 股票通.視窗管理_股票代碼視窗).Where(Function(f) f.Visible).ToList()
                        開著的.Close()
                    Next
-                   查詢個股代號.Text = ""
-                   查詢股票名稱.Text = ""
-               End Sub)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub 查詢個股代號_完全符合的代號也符合他股時直接顯示()
-        啟動()
-        清空資料()
-        執行("StockData.mdb", "INSERT INTO STOCK_ID_DATA (STOCK_ID, STOCK_NOTE) VALUES ('2881','富邦金'), ('2881A','富邦特')")
-        執行("StockData.mdb", "INSERT INTO STOCK_RECORD (STOCK_ID, STOCK_DATE, END_PRICE) VALUES ('2881','2024/01/04',65)")
-        Dim 查詢個股代號 As TextBox = 控制項(主畫面, "查詢個股代號"), 查詢股票名稱 As Control = 控制項(主畫面, "查詢股票名稱")
-        Dim 歷史股價 As DataGridView = 控制項(主畫面, "歷史股價")
-        Try
-            UI(Sub()
-                   主畫面.LoadStockList(1, 0)
-                   查詢個股代號.Text = "2881"
-                   按鍵(查詢個股代號, WM_CHAR, 13)
-               End Sub)
-            Assert.Equal({"富邦金", "1"}, UI(Function() {查詢股票名稱.Text, CStr(歷史股價.Rows.Count)}))
-            Assert.Equal("2024/01/04 四", UI(Function() 歷史股價.Rows(0).Cells("日期").Value))
-        Finally
-            UI(Sub()
                    查詢個股代號.Text = ""
                    查詢股票名稱.Text = ""
                End Sub)
