@@ -35,7 +35,7 @@ Public Class 記錄管理_股票代碼修改視窗
         SrstockRec = CmstockRec.ExecuteReader
         If SrstockRec.Read = True Then
             SrstockRec.Close()
-            MsgBox("股票代號：" & Trim(股票代號.Text) & " 已有建立記錄!", 64)
+            MsgBox("股票代號：" & Trim(股票代號.Text) & " 已有建立記錄!", MsgBoxStyle.Information)
             股票代號.Focus()
             Exit Sub
         Else
@@ -85,7 +85,7 @@ Public Class 記錄管理_股票代碼修改視窗
             SrstockRec = CmstockRec.ExecuteReader
             If SrstockRec.Read = True Then
                 SrstockRec.Close()
-                MsgBox("股票代號 " & Trim(股票代號.Text) & " 於股票記錄檔中已存在，您不可以建立相同的股票代號資料!", 64)
+                MsgBox("股票代號 " & Trim(股票代號.Text) & " 於股票記錄檔中已存在，您不可以建立相同的股票代號資料!", MsgBoxStyle.Information)
                 Exit Sub
             Else
                 SrstockRec.Close()
