@@ -63,7 +63,7 @@ Public Class 記錄管理_更新資劵進出視窗
     Private Sub 記錄管理_更新資劵進出視窗_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' KeyPreview is on, so pressing Enter anywhere on the form moves focus to the next
         ' control.
-        If Asc(e.KeyChar) = 13 Then My.Computer.Keyboard.SendKeys("{TAB}")
+        If Asc(e.KeyChar) = Keys.Enter Then My.Computer.Keyboard.SendKeys("{TAB}")
     End Sub
 
     Private Sub 起始日期_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles 起始日期.GotFocus

@@ -34,8 +34,8 @@ Public Class 記錄管理_歷始股價資料匯出
 
     '使用 Enter 即可更換焦點到下一個輸入欄位
     Private Sub 記錄管理_歷始股價資料匯出_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' 13 is the Enter key; KeyPreview lets the form see keys before the focused control does.
-        If Asc(e.KeyChar) = 13 Then
+        ' KeyPreview lets the form see keys before the focused control does.
+        If Asc(e.KeyChar) = Keys.Enter Then
             My.Computer.Keyboard.SendKeys("{TAB}")
         End If
     End Sub

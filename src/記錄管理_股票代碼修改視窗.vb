@@ -58,9 +58,9 @@ Public Class 記錄管理_股票代碼修改視窗
     End Sub
 
     Private Sub 記錄管理_股票代碼修改視窗_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' Enter (13) becomes Tab. KeyPreview lets the form see the key first, and focus moves in
+        ' Enter becomes Tab. KeyPreview lets the form see the key first, and focus moves in
         ' TabIndex order: code, name, save, close.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             My.Computer.Keyboard.SendKeys("{TAB}")
         End If
     End Sub

@@ -65,7 +65,7 @@ Public Class 記錄管理_股票代碼新增視窗
     Private Sub 記錄管理_股票代碼新增視窗_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' KeyPreview is on, so the form sees Enter before the focused box. Enter becomes Tab to
         ' step in TabIndex order: code, name, add button.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             My.Computer.Keyboard.SendKeys("{TAB}")
         End If
     End Sub
