@@ -51,7 +51,6 @@ Public Class 記錄管理_歷始股價資料匯出
 
     '資料匯出，將股票資料庫中的資料匯出成 CSV 檔案
     Private Sub 資料匯出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 資料匯出.Click
-        Dim Typed_in As MsgBoxStyle = MsgBoxStyle.YesNo
         ' Only elements 1 to 8 are filled per row; index 0 is never used.
         Dim Output(20) As String
         Dim OutFullPath, OutPrint As String
