@@ -35,7 +35,7 @@ Public Class 記錄管理_刪除所有股價記錄
         On Error GoTo ComError
         ' Jet can only compact a closed file into a new path, so all four connections are closed
         ' first and each file is compacted from a renamed copy back to its own name.
-        Dim Workspace As New DBEngine
+        Dim dbe As New DBEngine
         Dim BACKUP_FILENAME, FILENAME As String
         DataDB.Close()
         DataDB2.Close()
@@ -49,25 +49,25 @@ Public Class 記錄管理_刪除所有股價記錄
             BACKUP_FILENAME = AppPath + "BStockData.mdb"
             FILENAME = AppPath + "StockData.mdb"
             Rename(FILENAME, BACKUP_FILENAME)
-            Workspace.CompactDatabase(BACKUP_FILENAME, FILENAME)
+            dbe.CompactDatabase(BACKUP_FILENAME, FILENAME)
             ' The pre-compaction copy is deleted only after compaction succeeds; on an error
             ' ComError puts it back under its own name.
             Kill(BACKUP_FILENAME)
             BACKUP_FILENAME = AppPath + "BStockData2.mdb"
             FILENAME = AppPath + "StockData2.mdb"
             Rename(FILENAME, BACKUP_FILENAME)
-            Workspace.CompactDatabase(BACKUP_FILENAME, FILENAME)
+            dbe.CompactDatabase(BACKUP_FILENAME, FILENAME)
             Kill(BACKUP_FILENAME)
         Else
             BACKUP_FILENAME = AppPath + "\BStockData.mdb"
             FILENAME = AppPath + "\StockData.mdb"
             Rename(FILENAME, BACKUP_FILENAME)
-            Workspace.CompactDatabase(BACKUP_FILENAME, FILENAME)
+            dbe.CompactDatabase(BACKUP_FILENAME, FILENAME)
             Kill(BACKUP_FILENAME)
             BACKUP_FILENAME = AppPath + "\BStockData2.mdb"
             FILENAME = AppPath + "\StockData2.mdb"
             Rename(FILENAME, BACKUP_FILENAME)
-            Workspace.CompactDatabase(BACKUP_FILENAME, FILENAME)
+            dbe.CompactDatabase(BACKUP_FILENAME, FILENAME)
             Kill(BACKUP_FILENAME)
         End If
         If StrRight(AppPath, 1) = "\" Then
