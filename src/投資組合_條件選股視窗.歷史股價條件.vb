@@ -90,9 +90,9 @@ Partial Public Class 投資組合_條件選股視窗
     Public Sub 查創新低(ByVal 天數 As Integer)
         Dim SQLcmd As OleDbCommand
         Dim SQLReader2 As OleDbDataReader
-        Dim Good As Double
+        Dim 最低價 As Double
         Dim C(1000) As Double
-        Good = 10000
+        最低價 = 10000
         Module1.conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Trim(AppPath) & "StockData.mdb"
         DataDB2 = New OleDbConnection(conn)
         DataDB2.Open()
@@ -121,22 +121,22 @@ Partial Public Class 投資組合_條件選股視窗
             Loop
             SQLReader2.Close()
 
-            Good = 10000
+            最低價 = 10000
             Dim j As Integer
             ' Slot 0 is the latest close, and slots 1 to i - 1 hold the earlier days this stock
             ' filled. Closes of 0 are skipped. Because the low starts at 10000, only prior closes
             ' below 10000 can set it, and a stock with no such close is not a new low.
             For j = 1 To i - 1
                 If C(j) > 0 Then
-                    If C(j) < Good Then
-                        Good = C(j)
+                    If C(j) < 最低價 Then
+                        最低價 = C(j)
                     End If
                 End If
             Next
             ' The latest close must be strictly lower, so equalling the previous low does not
             ' match. Example: 天數 = 3 with closes 8, 9, 10, 11 newest first gives a low of 9, so 8
             ' matches.
-            If C(0) < Good And Good < 10000 Then
+            If C(0) < 最低價 And 最低價 < 10000 Then
                 Call 處理查尋次數(Trim(SQLReader("STOCK_ID")), Trim(SQLReader("STOCK_NOTE")))
             End If
             Dim k As Integer
@@ -158,9 +158,9 @@ Partial Public Class 投資組合_條件選股視窗
     Public Sub 查創新高(ByVal 天數 As Integer)
         Dim SQLcmd As OleDbCommand
         Dim SQLReader2 As OleDbDataReader
-        Dim Good As Double
+        Dim 最高價 As Double
         Dim C(1000) As Double
-        Good = 0
+        最高價 = 0
         Module1.conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Trim(AppPath) & "StockData.mdb"
         DataDB2 = New OleDbConnection(conn)
         DataDB2.Open()
@@ -188,17 +188,17 @@ Partial Public Class 投資組合_條件選股視窗
                 i = i + 1
             Loop
             SQLReader2.Close()
-            Good = 0
+            最高價 = 0
             Dim j As Integer
             For j = 1 To i - 1
-                If C(j) > Good Then
-                    Good = C(j)
+                If C(j) > 最高價 Then
+                    最高價 = C(j)
                 End If
             Next
             ' The latest close must be strictly higher than every prior close in the window.
             ' Equalling the previous high does not match, and a stock with no prior close is not
             ' a new high.
-            If C(0) > Good And Good > 0 Then
+            If C(0) > 最高價 And 最高價 > 0 Then
                 Call 處理查尋次數(Trim(SQLReader("STOCK_ID")), Trim(SQLReader("STOCK_NOTE")))
             End If
             Dim k As Integer
