@@ -239,7 +239,7 @@ Partial Public Class 投資組合_條件選股視窗
     Public Sub 查詢收盤均價計算(ByVal 收盤均價條件1 As Integer, ByVal 平均收盤價大小於條件 As String, ByVal 收盤均價條件2 As Integer)
         ' Holds up to 1001 closes. Index 收盤均價條件2 + 1 is written, so 收盤均價條件2 must stay at or below
         ' 999.
-        Dim ilds() As Double = New Double(1000) {}
+        Dim 收盤價() As Double = New Double(1000) {}
         Dim aver1, aver2, sum1, sum2 As Double
         Dim i, j As Integer
         ' AppPath is joined directly to the file name, so it must end with a path separator.
@@ -271,7 +271,7 @@ Partial Public Class 投資組合_條件選股視窗
             ' This reads at most 收盤均價條件2 + 2 records, newest first. And evaluates both sides, so
             ' Read is called once more even after the limit is reached.
             While dr2.Read And rtime <= 收盤均價條件2 + 1
-                ilds(CInt(rtime)) = CDbl(dr2("END_PRICE"))
+                收盤價(CInt(rtime)) = CDbl(dr2("END_PRICE"))
                 rtime = rtime + 1
             End While
             dr2.Close()
@@ -280,14 +280,14 @@ Partial Public Class 投資組合_條件選股視窗
             ' Index 0 is the latest close because of ORDER BY STOCK_DATE DESC. With 5 and 20,
             ' aver1 is the mean of the last 5 closes and aver2 the mean of the last 20.
             For j = 0 To 收盤均價條件1 - 1
-                sum1 = sum1 + ilds(j)
+                sum1 = sum1 + 收盤價(j)
             Next
             ' A stock with fewer records than the day count keeps zeros in the unread slots, which
             ' pulls the average down. With 收盤均價條件1 = 0, the result is 0/0 = NaN, and neither
             ' comparison below holds.
             aver1 = sum1 / 收盤均價條件1
             For i = 0 To 收盤均價條件2 - 1
-                sum2 = sum2 + ilds(i)
+                sum2 = sum2 + 收盤價(i)
             Next
             aver2 = sum2 / 收盤均價條件2
             ' Must match the combo box items "大於" and "小於" exactly. Any other text matches
@@ -305,7 +305,7 @@ Partial Public Class 投資組合_條件選股視窗
             ' Zeroes the slots this stock may have filled, so the next stock never averages in
             ' leftover closes.
             For j = 0 To 收盤均價條件2 + 1
-                ilds(j) = 0
+                收盤價(j) = 0
             Next
         End While
         dr.Close()
