@@ -262,16 +262,16 @@ Partial Public Class 投資組合_條件選股視窗
         dr = cmd.ExecuteReader
         While dr.Read
             ' The window title shows which stock is being checked while the loop runs.
-            Me.Text = "正在查詢股票代碼 " & Trim(CStr(dr("STOCK_ID"))) & " 的" & Str(收盤均價條件1) & " 日的均價是否 " & Trim(平均收盤價大小於條件) & Str(收盤均價條件2) & " 日的收盤均價"
+            Me.Text = "正在查詢股票代碼 " & Trim(dr("STOCK_ID")) & " 的" & Str(收盤均價條件1) & " 日的均價是否 " & Trim(平均收盤價大小於條件) & Str(收盤均價條件2) & " 日的收盤均價"
             SQL = "SELECT * FROM STOCK_RECORD WHERE STOCK_ID = ? ORDER BY STOCK_DATE DESC"
             cmd = New OleDbCommand(SQL, DataDB2)
-            cmd.Parameters.AddWithValue("@STOCK_ID", Trim(CStr(dr("STOCK_ID"))))
+            cmd.Parameters.AddWithValue("@STOCK_ID", Trim(dr("STOCK_ID")))
             dr2 = cmd.ExecuteReader
             rtime = 0
             ' This reads at most 收盤均價條件2 + 2 records, newest first. And evaluates both sides, so
             ' Read is called once more even after the limit is reached.
             While dr2.Read And rtime <= 收盤均價條件2 + 1
-                收盤價(CInt(rtime)) = CDbl(dr2("END_PRICE"))
+                收盤價(CInt(rtime)) = dr2("END_PRICE")
                 rtime = rtime + 1
             End While
             dr2.Close()
@@ -294,12 +294,12 @@ Partial Public Class 投資組合_條件選股視窗
             ' nothing.
             If 平均收盤價大小於條件 = "大於" Then
                 If aver1 > aver2 Then
-                    處理查尋次數(Trim(CStr(dr("STOCK_ID"))), Trim(CStr(dr("STOCK_NOTE"))))
+                    處理查尋次數(Trim(dr("STOCK_ID")), Trim(dr("STOCK_NOTE")))
                 End If
             End If
             If 平均收盤價大小於條件 = "小於" Then
                 If aver1 < aver2 Then
-                    處理查尋次數(Trim(CStr(dr("STOCK_ID"))), Trim(CStr(dr("STOCK_NOTE"))))
+                    處理查尋次數(Trim(dr("STOCK_ID")), Trim(dr("STOCK_NOTE")))
                 End If
             End If
             ' Zeroes the slots this stock may have filled, so the next stock never averages in
