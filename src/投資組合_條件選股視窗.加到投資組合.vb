@@ -3,7 +3,7 @@ Partial Public Class 投資組合_條件選股視窗
 
 #Region " 加到投資組合 "
     Private Sub 加到投資組合_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 加到投資組合.Click
-        Dim I As Integer, STOCK_ID As String, STOCK_NOTE As String, DATA_NO As Double
+        Dim I As Integer, STOCK_ID As String, STOCK_NOTE As String, MAKE_NO As Double
         Dim YY As OleDb.OleDbCommand, RFR As OleDb.OleDbDataReader, FOUND As Boolean
         If 資料顯示.RowCount = 0 Then
             MsgBox("沒有股價資料可供加入到投資組合中!", MsgBoxStyle.Information)
@@ -36,19 +36,18 @@ Partial Public Class 投資組合_條件選股視窗
                     RFR = YY.ExecuteReader()
 
                     If RFR.Read = True Then
-                        DATA_NO = RFR("MAKE_NO") + 1
+                        MAKE_NO = RFR("MAKE_NO") + 1
                     Else
-                        DATA_NO = 1
+                        MAKE_NO = 1
                     End If
                     RFR.Close()
 
                     SQL = "INSERT INTO STOCK_POTRFOLIO " & _
                     "(DATA_NO,MAKE_NO,STOCK_ID,STOCK_NOTE,NOW_PRICE,DN_PRICE,UP_PRICE,DATA_NOTE,STOCK_QUANTY,IN_PRICE,IN_QUANTY) " & _
                     "VALUES ("
-                    ' The DATA_NO column gets the portfolio number, while the local DATA_NO
-                    ' variable fills MAKE_NO.
+                    ' The DATA_NO column gets the portfolio number, and MAKE_NO the number read above.
                     SQL = SQL & Str(投資組合.SelectedIndex + 1) & ","
-                    SQL = SQL & Str(DATA_NO) & ","
+                    SQL = SQL & Str(MAKE_NO) & ","
                     SQL = SQL & "?,"
                     SQL = SQL & "?,"
                     ' New entries start with zero prices and quantities and an empty DATA_NOTE.
