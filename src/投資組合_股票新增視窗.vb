@@ -46,7 +46,7 @@ Public Class 投資組合_股票新增視窗
     Private Sub 股票代號_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 股票代號.LostFocus
         Dim MYC As OleDbCommand
         Dim DR As OleDbDataReader
-        Dim IS_INT As Integer
+        Dim ACOUNT As Integer
 
         If Trim(股票代號.Text) = "" Then Exit Sub
 
@@ -61,21 +61,21 @@ Public Class 投資組合_股票新增視窗
         MYC.Parameters.AddWithValue("?", "%" & Trim(股票代號.Text) & "%")
         DR = MYC.ExecuteReader
         If DR.Read Then
-            IS_INT = DR("ACOUNT")
+            ACOUNT = DR("ACOUNT")
             DR.Close()
             SQL = "SELECT * FROM STOCK_ID_DATA WHERE STOCK_ID LIKE ? OR STOCK_NOTE LIKE ?"
             MYC = New OleDbCommand(SQL, DataDB)
             MYC.Parameters.AddWithValue("?", "%" & Trim(股票代號.Text) & "%")
             MYC.Parameters.AddWithValue("?", "%" & Trim(股票代號.Text) & "%")
             DR = MYC.ExecuteReader
-            If IS_INT = 1 Then
+            If ACOUNT = 1 Then
                 If DR.Read Then
                     股票代號.Text = Trim(DR("STOCK_ID"))
                     股票名稱.Text = Trim(DR("STOCK_NOTE"))
                 End If
                 DR.Close()
             Else
-                If IS_INT > 0 Then
+                If ACOUNT > 0 Then
                     DR.Close()
                     ' Several partial matches can include the exact code, and the exact one wins
                     ' without opening the lookup window.
@@ -91,7 +91,7 @@ Public Class 投資組合_股票新增視窗
                     End If
                     DR.Close()
                 End If
-                If IS_INT > 0 Then
+                If ACOUNT > 0 Then
                     ' From here to the end of this procedure, errors are skipped, and that
                     ' includes the portfolio check below.
                     On Error Resume Next
