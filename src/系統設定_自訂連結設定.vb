@@ -3,9 +3,8 @@ Public Class 系統設定_自訂連結設定
         Dim iReturn As MsgBoxStyle
         iReturn = MsgBoxStyle.YesNo
         iReturn = MsgBox("您是否確定要離開自定連結設定功能?", MsgBoxStyle.YesNo)
-        ' AbortRetryIgnore (2) Or YesNo (4) is 6, the value MsgBox returns for Yes, so only Yes
-        ' closes the form and No leaves it open.
-        If iReturn = (MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.YesNo) Then
+        ' Only Yes closes the form; No leaves it open.
+        If iReturn = MsgBoxResult.Yes Then
             Me.Close() : Me.Dispose()
         Else
         End If
