@@ -223,7 +223,7 @@ Public Class 股票管理_股票買賣管理
         Dim R As Double
         Dim MSGR As Integer
         Dim NowPrice As Double
-        Dim OutTax, AOutTax, Tax, INOUTCHARGE, AINOUTCHARGE, 投資損益, OUTRUN As Double
+        Dim OutTax, AOutQuanty, Tax, INOUTCHARGE, AINOUTCHARGE, 投資損益, OUTRUN As Double
         Dim AINOUTMOUNT As Double
         Dim TotalCost As Double
         Dim RunQuanty As Double
@@ -262,9 +262,9 @@ Public Class 股票管理_股票買賣管理
             ' unsold lot counts as fully held.
             If DataReader22.Read() Then
                 If IsDBNull(DataReader22("AOUT_QUANTY")) = False Then
-                    AOutTax = DataReader22("AOUT_QUANTY")
+                    AOutQuanty = DataReader22("AOUT_QUANTY")
                 Else
-                    AOutTax = 0
+                    AOutQuanty = 0
                 End If
                 If IsDBNull(DataReader22("AINOUT_MOUNT")) = False Then
                     AINOUTMOUNT = DataReader22("AINOUT_MOUNT")
@@ -284,9 +284,9 @@ Public Class 股票管理_股票買賣管理
             End If
             DataReader22.Close()
             ' Remaining shares are the lot's IN_QUANTY minus the summed quantity of its linked
-            ' sells, which is read into AOutTax. For example, 1,000 bought and 400 sold leaves
+            ' sells, which is read into AOutQuanty. For example, 1,000 bought and 400 sold leaves
             ' 600.
-            OutQuanty = RunQuanty - AOutTax
+            OutQuanty = RunQuanty - AOutQuanty
             ' NowPrice holds the value of the remaining shares (quantity times NOW_PRICE), not a
             ' unit price. The profit and return lines depend on that.
             NowPrice = OutQuanty * DataReader("NOW_PRICE")
@@ -701,7 +701,7 @@ Public Class 股票管理_股票買賣管理
         Dim STOCKID As String
         Dim RunQuanty As Double
         Dim RunDate As String
-        Dim INOUTCHARGE, AINOUTCHARGE, TotalCost, OutTax, AOutTax, Tax, NowPrice, 投資損益, OutQuanty, AINOUTMOUNT As Double
+        Dim INOUTCHARGE, AINOUTCHARGE, TotalCost, OutTax, AOutQuanty, Tax, NowPrice, 投資損益, OutQuanty, AINOUTMOUNT As Double
         ' == 2012/08/11 ====
         conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Trim(AppPath) & "StockData.mdb"
         DataDB2 = New OleDbConnection(conn)
@@ -742,9 +742,9 @@ Public Class 股票管理_股票買賣管理
                 DataReader22 = DataCmd.ExecuteReader
                 If DataReader22.Read() Then
                     If IsDBNull(DataReader22("AOUT_QUANTY")) = False Then
-                        AOutTax = DataReader22("AOUT_QUANTY")
+                        AOutQuanty = DataReader22("AOUT_QUANTY")
                     Else
-                        AOutTax = 0
+                        AOutQuanty = 0
                     End If
                     If IsDBNull(DataReader22("AINOUT_MOUNT")) = False Then
                         AINOUTMOUNT = DataReader22("AINOUT_MOUNT")
@@ -764,7 +764,7 @@ Public Class 股票管理_股票買賣管理
                 End If
                 DataReader22.Close()
 
-                OutQuanty = RunQuanty - AOutTax
+                OutQuanty = RunQuanty - AOutQuanty
                 NowPrice = OutQuanty * DataReader("NOW_PRICE")
                 投資損益 = AINOUTMOUNT - TotalCost - AINOUTCHARGE - OutTax + NowPrice - NowPrice * 股票賣出交易稅比率 - NowPrice * 股票賣出手續費比率
                 投資損益總計 = 投資損益總計 + 投資損益
