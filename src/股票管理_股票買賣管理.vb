@@ -576,9 +576,7 @@ Public Class 股票管理_股票買賣管理
         End If
         MSG = "您是否確定要將於 " & Trim(交易日期) & " 的 " & Trim(類別) & " " & Trim(股票代號) & " [" & Trim(股票名稱) & "] 數量 " & Format(Quanty, "#,##0") & " 此筆交易資料刪除?"
         MSGR1 = MsgBox(MSG, MsgBoxStyle.YesNo)
-        ' MsgBoxStyle.AbortRetryIgnore (2) plus MsgBoxStyle.YesNo (4) is 6, the same number MsgBox
-        ' returns for Yes, so this branch runs only when the user answers Yes.
-        If MSGR1 = MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.YesNo Then
+        If MSGR1 = MsgBoxResult.Yes Then
             If Trim(類別) = "買進" Or Trim(類別) = "除權" Then
                 SQL = "SELECT * FROM STOCK_DATA WHERE OUT_SLIPNO = ?"
                 DataCmd = New OleDbCommand(SQL, DataDB)
@@ -606,9 +604,7 @@ Public Class 股票管理_股票買賣管理
                 Else
                     '==== 問問使用者是否要一次全部刪除 ====
                     MSGR1 = MsgBox("您要刪除此筆的買進資料中有相關的賣出資料,若您要刪除此筆資料將會連同賣出資料一同刪除,您是否確定要將他刪除?", MsgBoxStyle.YesNo)
-                    ' The same 2 + 4 = 6 test: only a Yes on this second prompt deletes the buy
-                    ' together with its linked sell rows.
-                    If MSGR1 = MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.YesNo Then
+                    If MSGR1 = MsgBoxResult.Yes Then
                         SQL = "DELETE FROM STOCK_DATA WHERE INOUT_SLIPNO = ?"
                         DataCmd = New OleDbCommand(SQL, DataDB)
                         DataCmd.Parameters.AddWithValue("@INOUT_SLIPNO", Trim(交易單號))
