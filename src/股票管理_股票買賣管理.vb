@@ -560,8 +560,8 @@ Public Class 股票管理_股票買賣管理
         交易日期 = Trim(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("交易日期").Value)
         股票代號 = Trim(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("股票代號").Value)
         股票名稱 = Trim(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("股票名稱").Value)
-        買進數量 = CVal(CStr(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("買進數量").Value))
-        賣出數量 = CVal(CStr(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("賣出數量").Value))
+        買進數量 = CVal(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("買進數量").Value)
+        賣出數量 = CVal(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("賣出數量").Value)
         ' An empty slip number means the totals row, which cannot be deleted.
         If Trim(交易單號) = "" Then Exit Sub
         找到買進資料 = False
