@@ -31,7 +31,7 @@ Public Class 統計報表_股票交易明細表
     ''' </summary>
     Private Sub 統計報表_股票交易明細表_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
 
             My.Computer.Keyboard.SendKeys("{TAB}")
 

@@ -201,7 +201,7 @@ Public Class 股票管理_股票買賣修改視窗
     Private Sub 股票管理_股票買賣修改視窗_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Enter acts as Tab. KeyPreview is on, so the form sees the key before the focused
         ' control.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             My.Computer.Keyboard.SendKeys("{TAB}")
         End If
 

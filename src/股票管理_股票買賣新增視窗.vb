@@ -269,7 +269,7 @@ Public Class 股票管理_股票買賣新增視窗
     ''' KeyPreview is on, so Enter anywhere on the form moves to the next control as Tab would.
     ''' </summary>
     Private Sub 股票管理_股票買賣新增視窗_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        If Asc(e.KeyChar) = 13 Then My.Computer.Keyboard.SendKeys("{TAB}")
+        If Asc(e.KeyChar) = Keys.Enter Then My.Computer.Keyboard.SendKeys("{TAB}")
     End Sub
 
     Private Sub 股票管理_股票買賣新增視窗_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
