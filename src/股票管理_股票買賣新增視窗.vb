@@ -173,10 +173,10 @@ Public Class 股票管理_股票買賣新增視窗
             Exit Sub
         End If
 
-        Dim OUTSLIPNO As String
+        Dim INOUTSLIPNO As String
         ' The new slip number is also passed to the detail reload, so the inserted row can be
         ' located there.
-        OUTSLIPNO = GetStockSlipno()
+        INOUTSLIPNO = GetStockSlipno()
         Dim BUYSLIPNO As String = ""
 
         ' Buys and rights issues put the shares in IN_QUANTY and leave OUT_QUANTY at 0. OUT_SLIPNO
@@ -237,7 +237,7 @@ Public Class 股票管理_股票買賣新增視窗
         ' OleDb binds "?" by position. These seven values must follow the placeholder order: the
         ' five leading columns, then STOCK_MEMO, then OUT_SLIPNO.
         Dim dbcom As New OleDb.OleDbCommand(SQL, DataDB)
-        dbcom.Parameters.AddWithValue("?", Trim(OUTSLIPNO))
+        dbcom.Parameters.AddWithValue("?", Trim(INOUTSLIPNO))
         dbcom.Parameters.AddWithValue("?", Trim(交易日期.Text))
         dbcom.Parameters.AddWithValue("?", Trim(交易類別.Text))
         dbcom.Parameters.AddWithValue("?", Trim(股票代號.Text))
@@ -247,7 +247,7 @@ Public Class 股票管理_股票買賣新增視窗
         dbcom.ExecuteNonQuery()
 
         股票管理_股票買賣管理.LoadStockMaster(Trim(股票代號.Text))
-        股票管理_股票買賣管理.LoadStockDetail(Trim(股票代號.Text), Trim(OUTSLIPNO))
+        股票管理_股票買賣管理.LoadStockDetail(Trim(股票代號.Text), Trim(INOUTSLIPNO))
 
         股票代號.Text = ""
         股票名稱.Text = ""
@@ -337,8 +337,8 @@ Public Class 股票管理_股票買賣新增視窗
             Exit Sub
         End If
 
-        Dim OUTSLIPNO As String
-        OUTSLIPNO = GetStockSlipno()
+        Dim INOUTSLIPNO As String
+        INOUTSLIPNO = GetStockSlipno()
         Dim BUYSLIPNO As String = ""
 
         If Trim(交易類別.Text) = "買進" Or Trim(交易類別.Text) = "除權" Then
@@ -390,7 +390,7 @@ Public Class 股票管理_股票買賣新增視窗
         End If
 
         Dim dbcom As New OleDb.OleDbCommand(SQL, DataDB)
-        dbcom.Parameters.AddWithValue("?", Trim(OUTSLIPNO))
+        dbcom.Parameters.AddWithValue("?", Trim(INOUTSLIPNO))
         dbcom.Parameters.AddWithValue("?", Trim(交易日期.Text))
         dbcom.Parameters.AddWithValue("?", Trim(交易類別.Text))
         dbcom.Parameters.AddWithValue("?", Trim(股票代號.Text))
@@ -400,7 +400,7 @@ Public Class 股票管理_股票買賣新增視窗
         dbcom.ExecuteNonQuery()
 
         股票管理_股票買賣管理.LoadStockMaster(Trim(股票代號.Text))
-        股票管理_股票買賣管理.LoadStockDetail(Trim(股票代號.Text), Trim(OUTSLIPNO))
+        股票管理_股票買賣管理.LoadStockDetail(Trim(股票代號.Text), Trim(INOUTSLIPNO))
         ' Save-and-leave closes the window after the refresh. The add-next button instead clears
         ' the entry fields and keeps the date and type for the next trade.
         Me.Close() : Me.Dispose()
