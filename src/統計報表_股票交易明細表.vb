@@ -325,7 +325,7 @@ Public Class 統計報表_股票交易明細表
         Dim 股票種類損益 As Double
         Dim ABalance As Double
         Dim Quanty As Double
-        Dim AllMount As String
+        Dim RunDate As String
         Dim Reader As OleDbDataReader
         Dim Reader2 As OleDbDataReader
 
@@ -353,7 +353,7 @@ Public Class 統計報表_股票交易明細表
             ' The remaining shares are IN_QUANTY minus the summed OUT_QUANTY of entries whose
             ' OUT_SLIPNO equals this lot's INOUT_SLIPNO, e.g. 1,000 − 400 = 600.
             Quanty = Reader("IN_QUANTY")
-            AllMount = Trim(Reader("INOUT_DATE"))
+            RunDate = Trim(Reader("INOUT_DATE"))
 
             charge = Reader("INOUT_CHARGE")
             OutTax = Reader("OUT_TAX")
