@@ -371,7 +371,7 @@ Public Class 統計報表_股票交易明細表
 
                 If Not (IsDBNull(Reader2("AOUT_QUANTY"))) Then
 
-                    AOut_Quanty = CDbl(Reader2("AOUT_QUANTY"))
+                    AOut_Quanty = Reader2("AOUT_QUANTY")
 
                 Else
 
@@ -381,7 +381,7 @@ Public Class 統計報表_股票交易明細表
 
                 If Not (IsDBNull(Reader2("AINOUT_MOUNT"))) Then
 
-                    AInou_Mount = CDbl(Reader2("AINOUT_MOUNT"))
+                    AInou_Mount = Reader2("AINOUT_MOUNT")
 
                 Else
 
@@ -391,7 +391,7 @@ Public Class 統計報表_股票交易明細表
 
                 If Not (IsDBNull(Reader2("AINOUT_CHARGE"))) Then
 
-                    AInou_Charge = CDbl(Reader2("AINOUT_CHARGE"))
+                    AInou_Charge = Reader2("AINOUT_CHARGE")
 
                 Else
 
@@ -401,7 +401,7 @@ Public Class 統計報表_股票交易明細表
 
                 If Not (IsDBNull(Reader2("AOUT_TAX"))) Then
 
-                    AOutTax = CDbl(Reader2("AOUT_TAX"))
+                    AOutTax = Reader2("AOUT_TAX")
 
                 Else
 
@@ -425,16 +425,16 @@ Public Class 統計報表_股票交易明細表
 
             資料顯示.Rows.Add()
             ARow = 資料顯示.Rows.Count - 1
-            投資損益 = CDbl(AInou_Mount - 投資成本 - AInou_Charge - AOutTax + ABalance - (ABalance * 股票賣出交易稅比率) - (ABalance * 股票賣出手續費比率))
+            投資損益 = AInou_Mount - 投資成本 - AInou_Charge - AOutTax + ABalance - (ABalance * 股票賣出交易稅比率) - (ABalance * 股票賣出手續費比率)
             股票種類損益 = 股票種類損益 + 投資損益
-            投資損益比例 = CDbl(Format((ABalance - 投資成本) / 投資成本 * 100, "#,##0.00"))
+            投資損益比例 = Format((ABalance - 投資成本) / 投資成本 * 100, "#,##0.00")
 
             ' By default the return compares ABalance with the full lot cost, e.g. (33,000 −
             ' 50,000) / 50,000 gives −34.00 %. Once nothing is held, ABalance is 0, so the
             ' realized profit over cost is used instead.
             If ABalance = 0 Then
 
-                投資損益比例 = CDbl(Format(CDbl(投資損益 / 投資成本) * 100, "#,##0.00"))
+                投資損益比例 = Format(投資損益 / 投資成本 * 100, "#,##0.00")
 
             End If
 
@@ -564,11 +564,11 @@ Public Class 統計報表_股票交易明細表
         BarRight = 15650
         BarBottom = 10950
 
-        PrintShow.LineP(300, 1300, BarRight, BarBottom, CDbl("0"), "BF")
+        PrintShow.LineP(300, 1300, BarRight, BarBottom, 0, "BF")
 
-        PrintShow.LineP(330, 1330, BarRight - 30, BarBottom - 30, CDbl("&HFFFFFF"), "BFB")
+        PrintShow.LineP(330, 1330, BarRight - 30, BarBottom - 30, &HFFFFFF, "BFB")
 
-        PrintShow.LineP(350, 1350, BarRight - 50, BarBottom - 50, CDbl("0"), "B")
+        PrintShow.LineP(350, 1350, BarRight - 50, BarBottom - 50, 0, "B")
 
         PrintShow.LineP(1800, 1350, 1800, BarBottom - 50, 0, "")
 
