@@ -38,7 +38,7 @@ Public Class 股票管理_股票結餘庫存視窗
         Dim I As Integer = 0
 
         ' No column can be sorted, so rows keep the date order from the query.
-        For I = I To 資料顯示.Columns.Count - 1
+        For I = 0 To 資料顯示.Columns.Count - 1
             資料顯示.Columns(I).SortMode = DataGridViewColumnSortMode.NotSortable
         Next
 
