@@ -644,12 +644,12 @@ Public Class 股票管理_股票買賣管理
     End Sub
 
     Private Sub 更新股價_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 更新股價.Click
-        Dim STOCKDATA As String = ""
+        Dim 股票代號 As String = ""
         Call 股票交易股價資料_KIMO()
         ' After prices change, the current stock's rows are rebuilt so the values and profit use
         ' the new NOW_PRICE.
-        If 股票資料顯示.Rows.Count > 0 Then STOCKDATA = Trim(股票資料顯示.Rows(股票資料顯示.CurrentCell.RowIndex).Cells("股票代號").Value)
-        Call LoadStockDetail(STOCKDATA, "")
+        If 股票資料顯示.Rows.Count > 0 Then 股票代號 = Trim(股票資料顯示.Rows(股票資料顯示.CurrentCell.RowIndex).Cells("股票代號").Value)
+        Call LoadStockDetail(股票代號, "")
         ' This restores the title that the price update replaced with its progress text.
         Me.Text = "股票買賣管理"
         Call 計算總投資損益()
