@@ -223,7 +223,7 @@ Public Class 股票管理_股票買賣管理
         Dim R As Double
         Dim MSGR As Integer
         Dim NowPrice As Double
-        Dim OutTax, AOutTax, Tax, INOUTCHARGE, AINOUTCHARGE, 投資損益, OUTRUN As Double
+        Dim OutTax, AOutQuanty, Tax, INOUTCHARGE, AINOUTCHARGE, 投資損益, OUTRUN As Double
         Dim AINOUTMOUNT As Double
         Dim TotalCost As Double
         Dim RunQuanty As Double
@@ -262,9 +262,9 @@ Public Class 股票管理_股票買賣管理
             ' unsold lot counts as fully held.
             If DataReader22.Read() Then
                 If IsDBNull(DataReader22("AOUT_QUANTY")) = False Then
-                    AOutTax = DataReader22("AOUT_QUANTY")
+                    AOutQuanty = DataReader22("AOUT_QUANTY")
                 Else
-                    AOutTax = 0
+                    AOutQuanty = 0
                 End If
                 If IsDBNull(DataReader22("AINOUT_MOUNT")) = False Then
                     AINOUTMOUNT = DataReader22("AINOUT_MOUNT")
@@ -284,9 +284,9 @@ Public Class 股票管理_股票買賣管理
             End If
             DataReader22.Close()
             ' Remaining shares are the lot's IN_QUANTY minus the summed quantity of its linked
-            ' sells, which is read into AOutTax. For example, 1,000 bought and 400 sold leaves
+            ' sells, which is read into AOutQuanty. For example, 1,000 bought and 400 sold leaves
             ' 600.
-            OutQuanty = RunQuanty - AOutTax
+            OutQuanty = RunQuanty - AOutQuanty
             ' NowPrice holds the value of the remaining shares (quantity times NOW_PRICE), not a
             ' unit price. The profit and return lines depend on that.
             NowPrice = OutQuanty * DataReader("NOW_PRICE")
@@ -560,8 +560,8 @@ Public Class 股票管理_股票買賣管理
         交易日期 = Trim(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("交易日期").Value)
         股票代號 = Trim(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("股票代號").Value)
         股票名稱 = Trim(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("股票名稱").Value)
-        買進數量 = CVal(CStr(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("買進數量").Value))
-        賣出數量 = CVal(CStr(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("賣出數量").Value))
+        買進數量 = CVal(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("買進數量").Value)
+        賣出數量 = CVal(資料顯示.Rows(資料顯示.CurrentCell.RowIndex).Cells("賣出數量").Value)
         ' An empty slip number means the totals row, which cannot be deleted.
         If Trim(交易單號) = "" Then Exit Sub
         找到買進資料 = False
@@ -576,9 +576,7 @@ Public Class 股票管理_股票買賣管理
         End If
         MSG = "您是否確定要將於 " & Trim(交易日期) & " 的 " & Trim(類別) & " " & Trim(股票代號) & " [" & Trim(股票名稱) & "] 數量 " & Format(Quanty, "#,##0") & " 此筆交易資料刪除?"
         MSGR1 = MsgBox(MSG, MsgBoxStyle.YesNo)
-        ' MsgBoxStyle.AbortRetryIgnore (2) plus MsgBoxStyle.YesNo (4) is 6, the same number MsgBox
-        ' returns for Yes, so this branch runs only when the user answers Yes.
-        If MSGR1 = MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.YesNo Then
+        If MSGR1 = MsgBoxResult.Yes Then
             If Trim(類別) = "買進" Or Trim(類別) = "除權" Then
                 SQL = "SELECT * FROM STOCK_DATA WHERE OUT_SLIPNO = ?"
                 DataCmd = New OleDbCommand(SQL, DataDB)
@@ -606,9 +604,7 @@ Public Class 股票管理_股票買賣管理
                 Else
                     '==== 問問使用者是否要一次全部刪除 ====
                     MSGR1 = MsgBox("您要刪除此筆的買進資料中有相關的賣出資料,若您要刪除此筆資料將會連同賣出資料一同刪除,您是否確定要將他刪除?", MsgBoxStyle.YesNo)
-                    ' The same 2 + 4 = 6 test: only a Yes on this second prompt deletes the buy
-                    ' together with its linked sell rows.
-                    If MSGR1 = MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.YesNo Then
+                    If MSGR1 = MsgBoxResult.Yes Then
                         SQL = "DELETE FROM STOCK_DATA WHERE INOUT_SLIPNO = ?"
                         DataCmd = New OleDbCommand(SQL, DataDB)
                         DataCmd.Parameters.AddWithValue("@INOUT_SLIPNO", Trim(交易單號))
@@ -648,12 +644,12 @@ Public Class 股票管理_股票買賣管理
     End Sub
 
     Private Sub 更新股價_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 更新股價.Click
-        Dim STOCKDATA As String = ""
+        Dim 股票代號 As String = ""
         Call 股票交易股價資料_KIMO()
         ' After prices change, the current stock's rows are rebuilt so the values and profit use
         ' the new NOW_PRICE.
-        If 股票資料顯示.Rows.Count > 0 Then STOCKDATA = Trim(股票資料顯示.Rows(股票資料顯示.CurrentCell.RowIndex).Cells("股票代號").Value)
-        Call LoadStockDetail(STOCKDATA, "")
+        If 股票資料顯示.Rows.Count > 0 Then 股票代號 = Trim(股票資料顯示.Rows(股票資料顯示.CurrentCell.RowIndex).Cells("股票代號").Value)
+        Call LoadStockDetail(股票代號, "")
         ' This restores the title that the price update replaced with its progress text.
         Me.Text = "股票買賣管理"
         Call 計算總投資損益()
@@ -701,7 +697,7 @@ Public Class 股票管理_股票買賣管理
         Dim STOCKID As String
         Dim RunQuanty As Double
         Dim RunDate As String
-        Dim INOUTCHARGE, AINOUTCHARGE, TotalCost, OutTax, AOutTax, Tax, NowPrice, 投資損益, OutQuanty, AINOUTMOUNT As Double
+        Dim INOUTCHARGE, AINOUTCHARGE, TotalCost, OutTax, AOutQuanty, Tax, NowPrice, 投資損益, OutQuanty, AINOUTMOUNT As Double
         ' == 2012/08/11 ====
         conn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Trim(AppPath) & "StockData.mdb"
         DataDB2 = New OleDbConnection(conn)
@@ -742,9 +738,9 @@ Public Class 股票管理_股票買賣管理
                 DataReader22 = DataCmd.ExecuteReader
                 If DataReader22.Read() Then
                     If IsDBNull(DataReader22("AOUT_QUANTY")) = False Then
-                        AOutTax = DataReader22("AOUT_QUANTY")
+                        AOutQuanty = DataReader22("AOUT_QUANTY")
                     Else
-                        AOutTax = 0
+                        AOutQuanty = 0
                     End If
                     If IsDBNull(DataReader22("AINOUT_MOUNT")) = False Then
                         AINOUTMOUNT = DataReader22("AINOUT_MOUNT")
@@ -764,7 +760,7 @@ Public Class 股票管理_股票買賣管理
                 End If
                 DataReader22.Close()
 
-                OutQuanty = RunQuanty - AOutTax
+                OutQuanty = RunQuanty - AOutQuanty
                 NowPrice = OutQuanty * DataReader("NOW_PRICE")
                 投資損益 = AINOUTMOUNT - TotalCost - AINOUTCHARGE - OutTax + NowPrice - NowPrice * 股票賣出交易稅比率 - NowPrice * 股票賣出手續費比率
                 投資損益總計 = 投資損益總計 + 投資損益
