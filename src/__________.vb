@@ -1,4 +1,0 @@
-Partial Public Class 主畫面_股票通
-    Inherits System.Windows.Forms.Form
-
-End Class
