@@ -10,7 +10,7 @@ Partial Public Class 主畫面_股票通
     ''' settings are read before layout, and sorting is switched off only after every grid has all
     ''' its columns.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub 主畫面_股票通_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '建立EXCEL檔案資料庫連結
 
         Dim MyKey As Object
