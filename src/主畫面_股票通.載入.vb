@@ -407,9 +407,7 @@ Partial Public Class 主畫面_股票通
                         End If
                         If FoundData = False Then
                             ChkBox = MsgBox("您尚有股價資料未更新，您是否要啟動自動更新股價資料視窗?", MsgBoxStyle.YesNo)
-                            ' AbortRetryIgnore (2) Or YesNo (4) is 6, the value MsgBox returns for
-                            ' Yes, so this branch runs only when the user answers Yes.
-                            If ChkBox = (MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.YesNo) Then
+                            If ChkBox = vbYes Then
                                 記錄管理_更新股價視窗.起始日期.Text = Format(DateAdd("d", 1, MyString), "yyyy/MM/dd")
                                 記錄管理_更新股價視窗.終止日期.Text = Trim(NowUpdDate)
                                 記錄管理_更新股價視窗.ShowDialog()
