@@ -274,8 +274,8 @@ Partial Public Class 主畫面_股票通
         On Error Resume Next
         Dim FoundPos, I As Double
         Dim 大盤 As String
-        Dim 成交量 As String
-        Dim MidDl As String
+        Dim 漲跌點數 As String
+        Dim 大盤成交量 As String
         Dim 漲跌 As String
         Dim HtmlFile As String = GetWebHtml("http://tw.stock.yahoo.com/")
         '讀取上市大盤
@@ -294,24 +294,24 @@ Partial Public Class 主畫面_股票通
         End If
         FoundPos = InStr(HtmlFile, "</td><td class=""vol""><span>")
         If FoundPos > 0 Then
-            成交量 = ""
+            漲跌點數 = ""
             ' This walks backwards from the marker to the previous '>'. The text found there is
-            ' shown before "點" in the title, and MidDl is shown after "成交量".
+            ' shown before "點" in the title, and 大盤成交量 is shown after "成交量".
             For I = FoundPos - 1 To 1 Step -1
                 If Mid(HtmlFile, I, 1) = ">" Then
                     Exit For
                 Else
-                    成交量 = Mid(HtmlFile, I, 1) & 成交量
+                    漲跌點數 = Mid(HtmlFile, I, 1) & 漲跌點數
                 End If
             Next
-            MidDl = ""
-            ' 27 is the length of this marker, so MidDl is the text right after it, up to the next
+            大盤成交量 = ""
+            ' 27 is the length of this marker, so 大盤成交量 is the text right after it, up to the next
             ' tag.
             For I = FoundPos + 27 To Len(HtmlFile)
                 If Mid(HtmlFile, I, 1) = "<" Then
                     Exit For
                 Else
-                    MidDl = MidDl & Mid(HtmlFile, I, 1)
+                    大盤成交量 = 大盤成交量 & Mid(HtmlFile, I, 1)
                 End If
             Next
             漲跌 = ""
@@ -327,9 +327,9 @@ Partial Public Class 主畫面_股票通
             End If
             ' The title text depends on 已註冊.
             If 已註冊 = False Then
-                Text = "股票通-股價資料管理系統 3.9(未註冊版) " & "上市大盤：" & 大盤 & " 點 " & 漲跌 & 成交量 & " 點 成交量 " & MidDl
+                Text = "股票通-股價資料管理系統 3.9(未註冊版) " & "上市大盤：" & 大盤 & " 點 " & 漲跌 & 漲跌點數 & " 點 成交量 " & 大盤成交量
             Else
-                Text = "股票通-股價資料管理系統 3.9 " & "上市大盤：" & 大盤 & " 點 " & 漲跌 & 成交量 & " 點 成交量 " & MidDl
+                Text = "股票通-股價資料管理系統 3.9 " & "上市大盤：" & 大盤 & " 點 " & 漲跌 & 漲跌點數 & " 點 成交量 " & 大盤成交量
             End If
         End If
     End Sub
