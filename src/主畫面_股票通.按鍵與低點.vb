@@ -42,11 +42,11 @@ Partial Public Class 主畫面_股票通
         If e.KeyCode = Keys.F8 Then
             '按下F8顯示,讀取那一年資料
             If 投資組合顯示.Columns.Item("低a點").Visible = True Then
-                Dim t1 As Double = CVal(InputBox("請輸入您要查尋的波浪日期天數", "", ""))
+                Dim Days As Double = CVal(InputBox("請輸入您要查尋的波浪日期天數", "", ""))
                 ' Zero, negative or non-numeric input changes nothing.
-                If t1 > 0 Then
-                    低abcde = Int(t1)
-                    WriteSystemSet("低abcde", t1)
+                If Days > 0 Then
+                    低abcde = Int(Days)
+                    WriteSystemSet("低abcde", Days)
                     讀取低點abcde()
 
                 End If
@@ -83,33 +83,33 @@ Partial Public Class 主畫面_股票通
     Sub 讀取低點abcde()
         '讀取低點
 
-        Dim t1 As Double = 0
-        Dim t2 As Double = 0
-        Dim t3 As Double
-        Dim t4 As String
-        Dim t5 As String = ""
+        Dim MaxPrice As Double = 0
+        Dim MinPrice As Double = 0
+        Dim NowPrice As Double
+        Dim StockID As String
+        Dim StartDate As String = ""
 
         For i = 0 To 投資組合顯示.Rows.Count - 1
-            t4 = Trim(投資組合顯示.Rows(i).Cells("股票代號").Value)
-            If Trim(t4) <> "" Then
+            StockID = Trim(投資組合顯示.Rows(i).Cells("股票代號").Value)
+            If Trim(StockID) <> "" Then
                 ' The cutoff date is taken from the first code that gives one and reused for every
                 ' later row; "" (too few rows) counts every row.
-                If Trim(t5) = "" Then t5 = 計算讀取日期(t4)
+                If Trim(StartDate) = "" Then StartDate = 計算讀取日期(StockID)
                 ' The comparison is strict, so records dated exactly on the cutoff are excluded.
                 SQL = "SELECT MAX(UP_PRICE) AS MAX_PRICE FROM STOCK_RECORD WHERE STOCK_ID = ? AND STOCK_DATE > ?"
                 Dim cm As New OleDbCommand(SQL, DataDB)
-                cm.Parameters.AddWithValue("@STOCK_ID", Trim(t4))
-                cm.Parameters.AddWithValue("@STOCK_DATE", Trim(t5))
+                cm.Parameters.AddWithValue("@STOCK_ID", Trim(StockID))
+                cm.Parameters.AddWithValue("@STOCK_DATE", Trim(StartDate))
                 Dim dr As OleDbDataReader = cm.ExecuteReader
-                If dr.Read Then t1 = CVal(dr("MAX_PRICE"))
+                If dr.Read Then MaxPrice = CVal(dr("MAX_PRICE"))
                 dr.Close()
 
                 SQL = "SELECT MIN(DN_RPICE) AS MIN_PRICE FROM STOCK_RECORD WHERE STOCK_ID = ? AND STOCK_DATE > ?"
                 cm = New OleDbCommand(SQL, DataDB)
-                cm.Parameters.AddWithValue("@STOCK_ID", Trim(t4))
-                cm.Parameters.AddWithValue("@STOCK_DATE", Trim(t5))
+                cm.Parameters.AddWithValue("@STOCK_ID", Trim(StockID))
+                cm.Parameters.AddWithValue("@STOCK_DATE", Trim(StartDate))
                 dr = cm.ExecuteReader
-                If dr.Read Then t2 = CVal(dr("MIN_PRICE"))
+                If dr.Read Then MinPrice = CVal(dr("MIN_PRICE"))
                 dr.Close()
 
                 ' The five fields are zeroed for each row before abcde receives this row's max and
@@ -120,11 +120,11 @@ Partial Public Class 主畫面_股票通
                 dd = 0
                 de = 0
 
-                投資組合顯示.Rows(i).Cells("最大值").Value = Format(t1, "#,##0.00")
-                投資組合顯示.Rows(i).Cells("最小值").Value = Format(t2, "#,##0.00")
+                投資組合顯示.Rows(i).Cells("最大值").Value = Format(MaxPrice, "#,##0.00")
+                投資組合顯示.Rows(i).Cells("最小值").Value = Format(MinPrice, "#,##0.00")
                 ' Values are shown with thousands separators and two decimals, so 1234.5 shows as
                 ' "1,234.50".
-                abcde(t1, t2)
+                abcde(MaxPrice, MinPrice)
                 投資組合顯示.Rows(i).Cells("低a點").Value = Format(da, "#,##0.00")
                 投資組合顯示.Rows(i).Cells("低b點").Value = Format(db, "#,##0.00")
                 投資組合顯示.Rows(i).Cells("低c點").Value = Format(dc, "#,##0.00")
@@ -134,15 +134,15 @@ Partial Public Class 主畫面_股票通
         Next
         '現在求如果目前股價比低a點更低的話,把底色設後來
         For i = 0 To 投資組合顯示.Rows.Count - 1
-            t3 = CVal(投資組合顯示.Rows(i).Cells("目前股價").Value)
+            NowPrice = CVal(投資組合顯示.Rows(i).Cells("目前股價").Value)
             ' A zero current price means no quote, so the row is not highlighted.
-            If t3 <> 0 Then
+            If NowPrice <> 0 Then
                 ' A level is highlighted when the current price is at or below it.
-                If t3 <= CVal(投資組合顯示.Rows(i).Cells("低a點").Value) Then 投資組合顯示.Rows(i).Cells("低a點").Style.BackColor = ColorTranslator.FromHtml("#DEF5BC")
-                If t3 <= CVal(投資組合顯示.Rows(i).Cells("低b點").Value) Then 投資組合顯示.Rows(i).Cells("低b點").Style.BackColor = ColorTranslator.FromHtml("#DEF5BC")
-                If t3 <= CVal(投資組合顯示.Rows(i).Cells("低c點").Value) Then 投資組合顯示.Rows(i).Cells("低c點").Style.BackColor = ColorTranslator.FromHtml("#DEF5BC")
-                If t3 <= CVal(投資組合顯示.Rows(i).Cells("低d點").Value) Then 投資組合顯示.Rows(i).Cells("低d點").Style.BackColor = ColorTranslator.FromHtml("#DEF5BC")
-                If t3 <= CVal(投資組合顯示.Rows(i).Cells("低e點").Value) Then 投資組合顯示.Rows(i).Cells("低e點").Style.BackColor = ColorTranslator.FromHtml("#DEF5BC")
+                If NowPrice <= CVal(投資組合顯示.Rows(i).Cells("低a點").Value) Then 投資組合顯示.Rows(i).Cells("低a點").Style.BackColor = ColorTranslator.FromHtml("#DEF5BC")
+                If NowPrice <= CVal(投資組合顯示.Rows(i).Cells("低b點").Value) Then 投資組合顯示.Rows(i).Cells("低b點").Style.BackColor = ColorTranslator.FromHtml("#DEF5BC")
+                If NowPrice <= CVal(投資組合顯示.Rows(i).Cells("低c點").Value) Then 投資組合顯示.Rows(i).Cells("低c點").Style.BackColor = ColorTranslator.FromHtml("#DEF5BC")
+                If NowPrice <= CVal(投資組合顯示.Rows(i).Cells("低d點").Value) Then 投資組合顯示.Rows(i).Cells("低d點").Style.BackColor = ColorTranslator.FromHtml("#DEF5BC")
+                If NowPrice <= CVal(投資組合顯示.Rows(i).Cells("低e點").Value) Then 投資組合顯示.Rows(i).Cells("低e點").Style.BackColor = ColorTranslator.FromHtml("#DEF5BC")
             End If
         Next
     End Sub
