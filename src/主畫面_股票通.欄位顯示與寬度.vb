@@ -6,83 +6,83 @@ Partial Public Class 主畫面_股票通
         ' Applies each saved show/hide choice to the portfolio grid. Every name looked up here
         ' must exist as a column of 投資組合顯示, or the lookup returns Nothing and setting Visible
         ' throws.
-        Dim Dim1 As Boolean
+        Dim 欄位顯示 As Boolean
 
         ' Each setting defaults to "1", so a column shows until its setting is saved as something
         ' other than 1. Val gives 0 for text that doesn't start with a number, so such a value
         ' hides the column.
-        Dim1 = (Val(GetSystemSet("股票名稱顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合股票名稱
+        欄位顯示 = (Val(GetSystemSet("股票名稱顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合股票名稱
             投資組合顯示.Columns("股票名稱").Visible = True
         Else
             投資組合顯示.Columns("股票名稱").Visible = False
         End If
 
-        Dim1 = (Val(GetSystemSet("目前股價顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合目前股價
+        欄位顯示 = (Val(GetSystemSet("目前股價顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合目前股價
             投資組合顯示.Columns("目前股價").Visible = True
         Else
             投資組合顯示.Columns("目前股價").Visible = False
         End If
 
-        Dim1 = (Val(GetSystemSet("滿足點顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合滿足點
+        欄位顯示 = (Val(GetSystemSet("滿足點顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合滿足點
             投資組合顯示.Columns("滿足點").Visible = True
         Else
             投資組合顯示.Columns("滿足點").Visible = False
         End If
 
-        Dim1 = (Val(GetSystemSet("停損點顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合停損點
+        欄位顯示 = (Val(GetSystemSet("停損點顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合停損點
             投資組合顯示.Columns("停損點").Visible = True
         Else
             投資組合顯示.Columns("停損點").Visible = False
         End If
 
-        Dim1 = (Val(GetSystemSet("前日收盤顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合前日收盤
+        欄位顯示 = (Val(GetSystemSet("前日收盤顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合前日收盤
             投資組合顯示.Columns("前日收盤").Visible = True
         Else
             投資組合顯示.Columns("前日收盤").Visible = False
         End If
 
-        Dim1 = (Val(GetSystemSet("前日收盤顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合前日收盤
+        欄位顯示 = (Val(GetSystemSet("前日收盤顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合前日收盤
             投資組合顯示.Columns("前日收盤").Visible = True
         Else
             投資組合顯示.Columns("前日收盤").Visible = False
         End If
 
-        Dim1 = (Val(GetSystemSet("漲跌金額顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合當日漲跌金額
+        欄位顯示 = (Val(GetSystemSet("漲跌金額顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合當日漲跌金額
             投資組合顯示.Columns("漲跌").Visible = True
         Else
             投資組合顯示.Columns("漲跌").Visible = False
         End If
 
-        Dim1 = (Val(GetSystemSet("漲跌比率顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合當日漲跌比率
+        欄位顯示 = (Val(GetSystemSet("漲跌比率顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合當日漲跌比率
             投資組合顯示.Columns("漲跌比率").Visible = True
         Else
             投資組合顯示.Columns("漲跌比率").Visible = False
         End If
 
-        Dim1 = (Val(GetSystemSet("成交量顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合當日成交量
+        欄位顯示 = (Val(GetSystemSet("成交量顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合當日成交量
             投資組合顯示.Columns("成交量").Visible = True
         Else
             投資組合顯示.Columns("成交量").Visible = False
         End If
 
-        Dim1 = (Val(GetSystemSet("買進單價顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合買進單價
+        欄位顯示 = (Val(GetSystemSet("買進單價顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合買進單價
             投資組合顯示.Columns("買進單價").Visible = True
         Else
             投資組合顯示.Columns("買進單價").Visible = False
         End If
 
-        Dim1 = (Val(GetSystemSet("買進股數顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合買進股數
+        欄位顯示 = (Val(GetSystemSet("買進股數顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合買進股數
             投資組合顯示.Columns("買進股數").Visible = True
         Else
             投資組合顯示.Columns("買進股數").Visible = False
@@ -90,8 +90,8 @@ Partial Public Class 主畫面_股票通
 
         ' One setting governs both the gain amount and the gain ratio column, so these two always
         ' show or hide together.
-        Dim1 = (Val(GetSystemSet("投資損益顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合投資損益
+        欄位顯示 = (Val(GetSystemSet("投資損益顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合投資損益
             投資組合顯示.Columns("投資損益").Visible = True
             投資組合顯示.Columns("投資損益比率").Visible = True
         Else
@@ -99,8 +99,8 @@ Partial Public Class 主畫面_股票通
             投資組合顯示.Columns("投資損益比率").Visible = False
         End If
 
-        Dim1 = (Val(GetSystemSet("摘要說明顯示", "1")) = 1)
-        If Dim1 = True Then '顯示投資組合摘要說明
+        欄位顯示 = (Val(GetSystemSet("摘要說明顯示", "1")) = 1)
+        If 欄位顯示 = True Then '顯示投資組合摘要說明
             投資組合顯示.Columns("摘要說明").Visible = True
         Else
             投資組合顯示.Columns("摘要說明").Visible = False
