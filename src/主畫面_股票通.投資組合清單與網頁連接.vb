@@ -18,8 +18,8 @@ Partial Public Class 主畫面_股票通
         Dim PREV_CLOSE_PRICE, STOCK_DIFF, STOCK_RATE, IN_PRICE, IN_TOTAL_PRICE, RECORD_TOTAL_PRICE As Double
         Dim IN_TOTAL_PRICE_ALL As Double = 0
         Dim rdb As System.Data.OleDb.OleDbDataReader
-        Dim sell_price, stealf_price, buy_fee_price As Double
-        Dim StockProfit_ALL As Double = 0
+        Dim sell_fee_price, sell_tax_price, buy_fee_price As Double
+        Dim RECORD_TOTAL_PRICE_ALL As Double = 0
 
 
         SQL = "SELECT * FROM STOCK_POTRFOLIO WHERE DATA_NO = " + Str(投資組合序) + " ORDER BY MAKE_NO"
@@ -62,14 +62,14 @@ Partial Public Class 主畫面_股票通
             IN_PRICE = rd("IN_PRICE") * rd("IN_QUANTY")
             buy_fee_price = IN_PRICE * 股票買進手續費比率
 
-            sell_price = rd("NOW_PRICE") * rd("IN_QUANTY") * 股票賣出手續費比率
-            stealf_price = rd("NOW_PRICE") * rd("IN_QUANTY") * 股票賣出交易稅比率
+            sell_fee_price = rd("NOW_PRICE") * rd("IN_QUANTY") * 股票賣出手續費比率
+            sell_tax_price = rd("NOW_PRICE") * rd("IN_QUANTY") * 股票賣出交易稅比率
 
             ' Cost includes the buy fee plus the sell fee and tax on the current value, so profit
             ' is what a sale now would net. E.g. 1,000 shares bought at 10 and now at 12: value
             ' 12,000 against 10,000 plus all three charges.
-            IN_TOTAL_PRICE = IN_PRICE + buy_fee_price + sell_price + stealf_price
-            IN_TOTAL_PRICE_ALL = IN_TOTAL_PRICE_ALL + IN_PRICE + buy_fee_price + sell_price + stealf_price
+            IN_TOTAL_PRICE = IN_PRICE + buy_fee_price + sell_fee_price + sell_tax_price
+            IN_TOTAL_PRICE_ALL = IN_TOTAL_PRICE_ALL + IN_PRICE + buy_fee_price + sell_fee_price + sell_tax_price
 
             '略過算出買進成本
             RECORD_TOTAL_PRICE = rd("NOW_PRICE") * rd("IN_QUANTY")
@@ -92,7 +92,7 @@ Partial Public Class 主畫面_股票通
             投資組合顯示.Rows(UseRows).Cells("郵件通知").Value = Trim(rd("SENT_MAIL_DATE"))
             If IN_TOTAL_PRICE <> 0 Then
                 投資組合顯示.Rows(UseRows).Cells("投資損益比率").Value = Format(((RECORD_TOTAL_PRICE - IN_TOTAL_PRICE) / IN_TOTAL_PRICE) * 100, "#,##0.00") + "%"
-                StockProfit_ALL += RECORD_TOTAL_PRICE
+                RECORD_TOTAL_PRICE_ALL += RECORD_TOTAL_PRICE
             Else
                 投資組合顯示.Rows(UseRows).Cells("投資損益比率").Value = Format(0, "#,##0.00") + "%"
             End If
@@ -220,7 +220,7 @@ Partial Public Class 主畫面_股票通
             投資組合顯示.Rows(UseRows).Cells("買進股數").Value = ""
             投資組合顯示.Rows(UseRows).Cells("投資損益").Value = Format(profit_all, "#,##0")
             If IN_TOTAL_PRICE_ALL <> 0 Then
-                投資組合顯示.Rows(UseRows).Cells("投資損益比率").Value = Format(((StockProfit_ALL - IN_TOTAL_PRICE_ALL) / IN_TOTAL_PRICE_ALL) * 100, "#,##0.00") + "%"
+                投資組合顯示.Rows(UseRows).Cells("投資損益比率").Value = Format(((RECORD_TOTAL_PRICE_ALL - IN_TOTAL_PRICE_ALL) / IN_TOTAL_PRICE_ALL) * 100, "#,##0.00") + "%"
             Else
                 投資組合顯示.Rows(UseRows).Cells("投資損益比率").Value = Format(0, "#,##0.00") + "%"
             End If
