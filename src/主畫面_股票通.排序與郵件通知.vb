@@ -372,16 +372,16 @@ Partial Public Class 主畫面_股票通
     ''' Headers and cells come only from visible columns.
     ''' </summary>
     Private Sub 複製到剪貼簿_Click(sender As Object, e As EventArgs) Handles 複製到剪貼簿.Click
-        Dim SErr As String = ""
+        Dim CopyText As String = ""
         Dim TMP As String
         Dim CL As Integer
         Dim RW As Integer
         For CL = 0 To 歷史股價.ColumnCount - 1
             If 歷史股價.Columns(CL).Visible = True Then
-                SErr = SErr & 歷史股價.Columns(CL).HeaderText & vbTab
+                CopyText = CopyText & 歷史股價.Columns(CL).HeaderText & vbTab
             End If
         Next
-        SErr = SErr & vbCr
+        CopyText = CopyText & vbCr
         For RW = 0 To 歷史股價.RowCount - 1
             For CL = 0 To 歷史股價.ColumnCount - 1
                 TMP = 歷史股價.Rows(RW).Cells(CL).Value
@@ -391,18 +391,18 @@ Partial Public Class 主畫面_股票通
                 ' else is copied trimmed.
                 If CVal(TMP) > 0.0 And InStr(TMP, ",") = 0 Then
                     If 歷史股價.Rows(RW).Cells(CL).Visible = True Then
-                        SErr = SErr & "  " & Trim(TMP) & vbTab
+                        CopyText = CopyText & "  " & Trim(TMP) & vbTab
                     End If
                 Else
                     If 歷史股價.Rows(RW).Cells(CL).Visible = True Then
-                        SErr = SErr & Trim(TMP) & vbTab
+                        CopyText = CopyText & Trim(TMP) & vbTab
                     End If
                 End If
             Next
-            SErr = SErr & vbCr
+            CopyText = CopyText & vbCr
         Next
         Clipboard.Clear()
-        Clipboard.SetText(SErr)
+        Clipboard.SetText(CopyText)
         MsgBox("資料複製完成!", vbInformation)
     End Sub
 
