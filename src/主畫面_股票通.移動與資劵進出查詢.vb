@@ -264,8 +264,8 @@ Partial Public Class 主畫面_股票通
     End Sub
 
     Private Sub 查詢日期_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 查詢日期.KeyPress
-        ' Enter (character 13) runs the query for the typed date.
-        If e.KeyChar = Chr(13) Then
+        ' Enter runs the query for the typed date.
+        If e.KeyChar = vbCr Then
             讀取資劵進出資料()
         End If
     End Sub
