@@ -10,7 +10,7 @@ Partial Public Class 主畫面_股票通
     ''' settings are read before layout, and sorting is switched off only after every grid has all
     ''' its columns.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub 主畫面_股票通_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '建立EXCEL檔案資料庫連結
 
         Dim MyKey As Object
@@ -407,9 +407,7 @@ Partial Public Class 主畫面_股票通
                         End If
                         If FoundData = False Then
                             ChkBox = MsgBox("您尚有股價資料未更新，您是否要啟動自動更新股價資料視窗?", MsgBoxStyle.YesNo)
-                            ' AbortRetryIgnore (2) Or YesNo (4) is 6, the value MsgBox returns for
-                            ' Yes, so this branch runs only when the user answers Yes.
-                            If ChkBox = (MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.YesNo) Then
+                            If ChkBox = vbYes Then
                                 記錄管理_更新股價視窗.起始日期.Text = Format(DateAdd("d", 1, MyString), "yyyy/MM/dd")
                                 記錄管理_更新股價視窗.終止日期.Text = Trim(NowUpdDate)
                                 記錄管理_更新股價視窗.ShowDialog()
