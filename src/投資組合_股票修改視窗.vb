@@ -6,9 +6,9 @@ Public Class 投資組合_股票修改視窗
     End Sub
 
     Private Sub 投資組合_股票修改視窗_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' Enter (13) moves to the next field like Tab; KeyPreview lets the form see keys before
+        ' Enter moves to the next field like Tab; KeyPreview lets the form see keys before
         ' its controls do.
-        If Asc(e.KeyChar) = 13 Then My.Computer.Keyboard.SendKeys("{TAB}")
+        If Asc(e.KeyChar) = Keys.Enter Then My.Computer.Keyboard.SendKeys("{TAB}")
     End Sub
 
     Private Sub 投資組合_股票修改視窗_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp

@@ -2,7 +2,7 @@ Public Class 系統設定_系統設定作業
     Private Sub 系統設定_系統設定作業_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Turns Enter into Tab so Enter moves to the next field; KeyPreview lets the form see the
         ' key before the focused control does.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             My.Computer.Keyboard.SendKeys("{TAB}")
         End If
     End Sub

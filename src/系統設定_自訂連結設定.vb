@@ -11,9 +11,9 @@ Public Class 系統設定_自訂連結設定
     End Sub
 
     Private Sub 系統設定_自訂連結設定_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' Enter is character 13; KeyPreview is set on the form, so this runs before the focused
+        ' KeyPreview is set on the form, so this runs before the focused
         ' text box and Enter moves focus like Tab.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             My.Computer.Keyboard.SendKeys("{TAB}") '先按下enter接著會執行Tab
         End If
     End Sub

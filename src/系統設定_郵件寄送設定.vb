@@ -4,9 +4,9 @@
 ''' </summary>
 Public Class 系統設定_郵件寄送設定
     Private Sub 系統設定_郵件寄送設定_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' Enter (13) moves focus to the next control like Tab. This only works because KeyPreview
+        ' Enter moves focus to the next control like Tab. This only works because KeyPreview
         ' is True, which lets the form see the key before the text box does.
-        If Asc(e.KeyChar) = 13 Then My.Computer.Keyboard.SendKeys("{TAB}")
+        If Asc(e.KeyChar) = Keys.Enter Then My.Computer.Keyboard.SendKeys("{TAB}")
     End Sub
     Private Sub 系統設定_郵件寄送設定_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         郵件通知.CheckState = CVal(GetSystemSet("郵件通知", 0))
